@@ -1,0 +1,362 @@
+Imports GTA
+Imports GTA.Native
+Imports GTA.Math
+Imports System.Drawing
+Partial Public Class LosSantosBusService2
+    Inherits Script
+    Public WorkingBusesCurrent As List(Of Vehicle)
+    Public Sub PlayerEnterBus()
+        ' Boarding only works on a bus or airbus within 16 units whose front-left door is open.
+        ' The player always takes the passenger seat.
+        If Not Game.Player.Character.IsInVehicle Then
+            For Each bus As Vehicle In World.GetNearbyVehicles(Game.Player.Character.Position, 16)
+                If (bus.Model = "bus" Or bus.Model = "airbus") And bus.IsDoorOpen(VehicleDoor.FrontLeftDoor) Then
+                    If EnableCustomEnterKey = False Then
+                        If Game.IsControlPressed(2, Control.Enter) Then
+                            ' Any running task is cleared first so that the enter task starts at
+                            ' once.
+                            Game.Player.Character.Task.ClearAll()
+                            Game.Player.Character.Task.EnterVehicle(bus, VehicleSeat.Passenger)
+                        End If
+                    Else
+                        If Game.IsControlPressed(2, CustomEnterKey) Then
+                            Game.Player.Character.Task.ClearAll()
+                            Game.Player.Character.Task.EnterVehicle(bus, VehicleSeat.Passenger)
+                        End If
+                    End If
+                End If
+            Next
+        End If
+        ' Any movement key pressed while walking to a bus cancels the boarding.
+        If Game.Player.Character.GetVehicleIsTryingToEnter().Model = "bus" Or Game.Player.Character.GetVehicleIsTryingToEnter().Model = "airbus" Then
+            If Game.IsControlPressed(2, Control.MoveUp) Or Game.IsControlPressed(2, Control.MoveDown) Or Game.IsControlPressed(2, Control.MoveRight) Or Game.IsControlPressed(2, Control.MoveLeft) Or Game.IsControlPressed(2, Control.MoveUpOnly) Or Game.IsControlPressed(2, Control.MoveDownOnly) Or Game.IsControlPressed(2, Control.MoveRightOnly) Or Game.IsControlPressed(2, Control.MoveLeftOnly) Then
+                Game.Player.Character.Task.ClearAll()
+            End If
+        End If
+    End Sub
+    Public Sub DisplayHelpTextThisFrame(text As String)
+        Native.Function.Call(CType(&H8509B634FBE7DA11UL, Hash), "STRING")
+        Native.Function.Call(CType(&H6C188BE134E074AAUL, Hash), text)
+        Native.Function.Call(CType(&H238FFE5C7B0498A6UL, Hash), 0, 0, 10, -1)
+    End Sub
+    Public LastBike As Vehicle
+    ''' <summary>
+    ''' Remembers the last bicycle the player used, so it can be loaded onto a bus later.
+    ''' </summary>
+    Public Sub SaveBike()
+        If Entity.Exists(Game.Player.Character.LastVehicle) Then
+            If Game.Player.Character.LastVehicle.ClassType = VehicleClass.Cycles Then
+                LastBike = Game.Player.Character.LastVehicle
+            End If
+        End If
+    End Sub
+    Public Sub AttachDettachBike()
+        If BikeAttached = False And Entity.Exists(LastBike) Then
+            ' While the player is in a vehicle, LastVehicle is the vehicle the player is in now.
+            If Game.Player.Character.IsInVehicle Then
+                ' The bike must be within 13 units of the bus driver's position, not the bus
+                ' origin.
+                If (Game.Player.Character.LastVehicle.Model = "bus" Or Game.Player.Character.LastVehicle.Model = "airbus") And LastBike.Position.DistanceTo(Game.Player.Character.LastVehicle.Driver.Position) < 13 Then
+                    If BikeInside = False Then
+                        LastBike.AttachTo(Game.Player.Character.LastVehicle, 0, New Vector3(0.0F, 6.6F, 0.0F), New Vector3(0.0F, 0.0F, 270.0F))
+                        BikeAttached = True
+                    Else
+                        ' A bmx sits lower inside the bus than other bicycles: 0.15 instead of
+                        ' 0.35.
+                        If LastBike.Model = "bmx" Then
+                            LastBike.AttachTo(Game.Player.Character.LastVehicle, 0, New Vector3(-0.8F, -0.8F, 0.15F), New Vector3(0.0F, 0.0F, 180.0F))
+                            BikeAttached = True
+                        Else
+                            LastBike.AttachTo(Game.Player.Character.LastVehicle, 0, New Vector3(-0.8F, -0.8F, 0.35F), New Vector3(0.0F, 0.0F, 180.0F))
+                            BikeAttached = True
+                        End If
+                    End If
+                End If
+            End If
+        End If
+        ' Once the player is no longer in a vehicle, the bike is released and the player is sent
+        ' to ride it.
+        If BikeAttached = True And Entity.Exists(LastBike) Then
+            If Game.Player.Character.IsInVehicle = False Then
+                If BikeInside = False Then
+                    LastBike.Detach()
+                    BikeAttached = False
+                Else
+                    ' An inside bike is first moved to an offset outside the bus and then
+                    ' detached, so it is not dropped inside the bus.
+                    LastBike.AttachTo(Game.Player.Character.LastVehicle, 0, New Vector3(2.2F, 5.0F, 0.0F), New Vector3(0.0F, 0.0F, 270.0F))
+                    LastBike.Detach()
+                    BikeAttached = False
+                End If
+                Game.Player.Character.Task.EnterVehicle(LastBike, VehicleSeat.Driver)
+            End If
+        End If
+        ' Any movement key cancels walking to the bike.
+        If Game.Player.Character.GetVehicleIsTryingToEnter = LastBike Then
+            If Game.IsControlPressed(2, Control.MoveUp) Or Game.IsControlPressed(2, Control.MoveDown) Or Game.IsControlPressed(2, Control.MoveRight) Or Game.IsControlPressed(2, Control.MoveLeft) Or Game.IsControlPressed(2, Control.MoveUpOnly) Or Game.IsControlPressed(2, Control.MoveDownOnly) Or Game.IsControlPressed(2, Control.MoveRightOnly) Or Game.IsControlPressed(2, Control.MoveLeftOnly) Then
+                Game.Player.Character.Task.ClearAll()
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Draws a 400x170 panel whose top-left corner is at DisplayX, DisplayY.
+    ''' </summary>
+    Public Sub BusDisplayInBus()
+        If Game.Player.Character.IsInVehicle Then
+            If Game.Player.Character.LastVehicle.Model = "bus" Or Game.Player.Character.LastVehicle.Model = "airbus" Then
+                Dim br As Vehicle = Game.Player.Character.LastVehicle
+                Dim displayba As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
+                displayba.Draw()
+                If Line(br) > 1 And Line(br) < 300 Then
+                    Dim titul As New UIText(Line(br), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
+                    titul.Draw()
+                ElseIf Line(br) > 300 And Line(br) < 700 Then
+                    Dim titul As New UIText(Line(br), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
+                    titul.Draw()
+                End If
+                Dim nterm As Integer
+                Dim tterm As Integer
+                nterm = NextStationIndex(br)
+                tterm = CurrentStationIndex(br)
+                ' These loops move forward to the next terminal, which is shown as the headline.
+                ' They never end unless the line has a terminal at or after the starting index.
+                While IsTerminal(nterm, Line(br)) = False
+                    nterm += 1
+                End While
+                While IsTerminal(tterm, Line(br)) = False
+                    tterm += 1
+                End While
+                ' When finaltask is set, the list is counted from the current station instead of
+                ' the next one.
+                If finaltask(br) = False Then
+                    Dim guisn As New UIText(StationName(NextStation(nterm, Line(br))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                    guisn.Draw()
+                Else
+                    Dim guisn As New UIText(StationName(NextStation(tterm, Line(br))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                    guisn.Draw()
+                End If
+                Dim guins As New UIText("Next Stop", New Point(DisplayX + 56, DisplayY + 150), 0.25F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                guins.Draw()
+                Dim sp As Boolean
+                sp = False
+                ' Up to four stops are listed upward, 20 pixels apart, and the list stops at the
+                ' terminal. For example, if the next index is 5 and the terminal is 6, only rows 5
+                ' and 6 are drawn.
+                If finaltask(br) = False Then
+                    Dim snnb2 As New UIText(StationName(NextStation(NextStationIndex(br), Line(br))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                    snnb2.Draw()
+                    If NextStationIndex(br) = nterm Then
+                        sp = True
+                    End If
+                    If sp = False Then
+                        Dim snnb21 As New UIText(StationName(NextStation(NextStationIndex(br) + 1, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb21.Draw()
+                        If NextStationIndex(br) + 1 = nterm Then
+                            sp = True
+                        End If
+                    End If
+                    If sp = False Then
+                        Dim snnb22 As New UIText(StationName(NextStation(NextStationIndex(br) + 2, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb22.Draw()
+                        If NextStationIndex(br) + 2 = nterm Then
+                            sp = True
+                        End If
+                    End If
+                    If sp = False Then
+                        Dim snnb23 As New UIText(StationName(NextStation(NextStationIndex(br) + 3, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb23.Draw()
+                    End If
+                Else
+                    ' The current stop blinks, switching about every 30 ticks. CInt rounds halves
+                    ' to even, so the periods vary by a tick.
+                    If CInt(Timer / 30) Mod 2 = 0 Then
+                        Dim snnb2 As New UIText(StationName(NextStation(CurrentStationIndex(br), Line(br))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb2.Draw()
+                    End If
+                    If CurrentStationIndex(br) = tterm Then
+                        sp = True
+                    End If
+                    If sp = False Then
+                        Dim snnb21 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 1, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb21.Draw()
+                        If CurrentStationIndex(br) + 1 = tterm Then
+                            sp = True
+                        End If
+                    End If
+                    If sp = False Then
+                        Dim snnb22 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 2, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb22.Draw()
+                        If CurrentStationIndex(br) + 2 = tterm Then
+                            sp = True
+                        End If
+                    End If
+                    If sp = False Then
+                        Dim snnb23 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 3, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        snnb23.Draw()
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Charges 2 for a bus and 3 for an airbus, and only in the passenger seat. The charge is taken
+    ''' once per ride, because FarePayed is cleared only when the player is on foot.
+    ''' </summary>
+    Public Sub BusFare()
+        If Game.Player.Character.IsInVehicle Then
+            If Game.Player.Character.LastVehicle.Model = "bus" And Game.Player.Character.LastVehicle.GetPedOnSeat(VehicleSeat.Passenger) = Game.Player.Character And FarePayed = False Then
+                Game.Player.Money -= 2
+                FarePayed = True
+            End If
+            If Game.Player.Character.LastVehicle.Model = "airbus" And Game.Player.Character.LastVehicle.GetPedOnSeat(VehicleSeat.Passenger) = Game.Player.Character And FarePayed = False Then
+                Game.Player.Money -= 3
+                FarePayed = True
+            End If
+        Else
+            FarePayed = False
+        End If
+    End Sub
+    ''' <summary>
+    ''' Runs every script tick. Timer counts ticks, so all the start delays and refresh periods
+    ''' below are in ticks. RefreshTime must not be zero, because Timer Mod 0 throws.
+    ''' </summary>
+    Public Sub Update(sender As Object, e As EventArgs) Handles Me.Tick
+        If Not SettingsLoaded Then
+            LoadSettings()
+        End If
+        If SettingsLoaded Then
+            ' Bus management starts once Timer passes 30 * FeatureBegin, for example after 300
+            ' ticks when FeatureBegin is 10. It stays off while the service is disabled, but Timer
+            ' keeps counting.
+            If Timer > (30 * FeatureBegin) And deleted = False Then
+                If Timer Mod RefreshTime = 0 Then
+                    AddBuses()
+                End If
+                If Timer Mod RefreshTime = 0 Then
+                    SpawnBuses()
+                End If
+                If Timer Mod RefreshTime = 0 Then
+                    SetBusesList()
+                End If
+                ' WorkingBusesCurrent gets the same list object as WorkingBuses, not a copy. It is
+                ' set after SetBusesList has run on this tick.
+                If Timer Mod RefreshTime = 0 And WorkingBuses IsNot Nothing And FollowStationSeriesEnabled = True Then
+                    If WorkingBuses IsNot Nothing Then
+                        WorkingBusesCurrent = WorkingBuses
+                        TaskBusesToFollowStationSeries()
+                    End If
+                End If
+                If Timer Mod RefreshTime = 0 Then
+                    FixDriverDespawn()
+                End If
+                If Timer Mod RefreshTime = 0 Then
+                    If DeleteUnusedBuses2 = True Then
+                        DeleteUnusedBuses()
+                    End If
+                End If
+                If Timer Mod RefreshTime = 0 Then
+                    DeleteNotInRithmeBuses()
+                End If
+                ' Player features start RefreshTime + 120 ticks after bus management, so at least
+                ' one refresh has already run. For example, with FeatureBegin 10 and RefreshTime
+                ' 300 they start after tick 720.
+                If Timer > ((FeatureBegin * 30) + RefreshTime + 120) Then
+                    If IsPremuim = True Then
+                        If DisplayBD = True Then
+                            BusDisplay()
+                        End If
+                        BusDisplayInBus()
+                    End If
+                    PlayerEnterBus()
+                    SkipTrack()
+                    SaveBike()
+                    AttachDettachBike()
+                    BusFare()
+                End If
+                If (EnableCustomDisplayKey = False And Game.IsControlJustPressed(2, Control.Context)) Or (EnableCustomDisplayKey = True And Game.IsControlJustPressed(2, CustomDisplayKey)) Then
+                    ' Setting KeyReady to False here stops the next If from turning the display
+                    ' straight back off on the same press. KeyReady comes back every 4 ticks.
+                    If DisplayBD = False And KeyReady = True Then
+                        DisplayBD = True
+                        KeyReady = False
+                    End If
+                    If DisplayBD = True And KeyReady = True Then
+                        DisplayBD = False
+                        KeyReady = False
+                    End If
+                End If
+            End If
+            Timer += 1
+            If Timer Mod 4 = 0 Then
+                KeyReady = True
+            End If
+            ' Timer is wound back only when no bus has a nonzero TimerSet. The new value stays
+            ' above 30 * FeatureBegin, so the start delay does not run again.
+            If Timer > 9999999 Then
+                Dim snb As Boolean
+                snb = False
+                For Each bus As Vehicle In WorkingBuses
+                    If TimerSet(bus) <> 0 Then
+                        snb = True
+                    End If
+                Next
+                If snb = False Then
+                    Timer = ((FeatureBegin * 30) + 18001)
+                End If
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' When the script is aborted, it removes its own buses and then every bus or airbus in the
+    ''' world, together with their drivers and passengers. Setting deleted stops further spawning.
+    ''' </summary>
+    Public Sub ScriptException(sender As Object, e As EventArgs) Handles Me.Aborted
+        For Each bus As Vehicle In WorkingBuses
+            For Each snfa As Ped In bus.Passengers
+                snfa.Delete()
+            Next
+            bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
+            bus.Delete()
+        Next
+        For Each bus As Vehicle In World.GetAllVehicles
+            If bus.Model = "bus" Or bus.Model = "airbus" Then
+                For Each snfa As Ped In bus.Passengers
+                    snfa.Delete()
+                Next
+                bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
+                bus.Delete()
+            End If
+        Next
+        deleted = True
+    End Sub
+    Public Sub Pressed(sender As Object, k As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        ' F11 enables the service without checking KeyReady.
+        If k.KeyCode = Windows.Forms.Keys.F11 Then
+            deleted = False
+            UI.ShowSubtitle("LSBS enabled", 2000)
+        End If
+        If k.KeyCode = Windows.Forms.Keys.F10 Then
+            ' This branch sets KeyReady to False, so the disable branch below cannot run on the
+            ' same F10 press.
+            If KeyReady = True And deleted = True Then
+                deleted = False
+                UI.ShowSubtitle("LSBS enabled", 2000)
+                KeyReady = False
+            End If
+            If KeyReady = True And deleted = False Then
+                ' Disabling with F10 removes only the buses in WorkingBuses, not every bus in the
+                ' world.
+                For Each bus As Vehicle In WorkingBuses
+                    For Each snfa As Ped In bus.Passengers
+                        snfa.Delete()
+                    Next
+                    bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
+                    bus.Delete()
+                Next
+                deleted = True
+                UI.ShowSubtitle("LSBS disabled", 2000)
+                KeyReady = False
+            End If
+        End If
+    End Sub
+End Class
