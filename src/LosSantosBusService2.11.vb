@@ -327,4 +327,11 @@ Partial Public Class LosSantosBusService2
             End If
         End If
     End Sub
+    Public Sub TaskBusesToFollowStationSeries()
+        ' filled by issue 4
+    End Sub
+
+    Public Function finaltask(ByVal Bus As Vehicle) As Boolean
+        ' filled by issue 4
+    End Function
 End Class

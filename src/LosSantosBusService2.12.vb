@@ -824,4 +824,7 @@ Partial Public Class LosSantosBusService2
 
 
 #End Region
+    Public Sub SpawnBuses()
+        ' filled by issue 3
+    End Sub
 End Class

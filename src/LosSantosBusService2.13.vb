@@ -359,4 +359,10 @@ Partial Public Class LosSantosBusService2
             End If
         End If
     End Sub
+    Public Sub SkipTrack()
+        ' filled by issue 5
+    End Sub
+    Public Sub BusDisplay()
+        ' filled by issue 6
+    End Sub
 End Class

@@ -1181,4 +1181,8 @@ Partial Public Class LosSantosBusService2
     End Function
 
 
+    Public Function StationName(ByVal Station As Vector3) As String
+        ' filled by issue 6
+    End Function
+
 End Class

@@ -390,10 +390,10 @@ Partial Public Class LosSantosBusService2
     End Property
 
     ''' <summary>
-    ''' Read-only view of the per-bus boarding flags, in the same slot order as IsStopped. Nothing
-    ''' here sets these flags, so the backing fields have to be written directly.
+    ''' Per-bus boarding flags, in the same slot order as IsStopped. ClientEnterBus and
+    ''' CheckClientEnteringBus set them through the setter below.
     ''' </summary>
-    Public ReadOnly Property ClientsEntering(Bus As Vehicle) As Boolean
+    Public Property ClientsEntering(Bus As Vehicle) As Boolean
         Get
             ' The first matching slot wins, as in IsStopped.
             If Bus = Line10Bus1 Then Return ClientsEnteringl10n1
@@ -456,5 +456,69 @@ Partial Public Class LosSantosBusService2
             ' A vehicle outside every slot reads as having no passengers boarding.
             Return False
         End Get
+        Set(value As Boolean)
+            ' Each line is a separate If, not an ElseIf. All 57 comparisons therefore run on every
+            ' write, and a Vehicle held in more than one slot updates every matching field. A
+            ' Vehicle that matches no slot changes nothing and raises no error. VB only compiles =
+            ' between Vehicle values through the type's overloaded equality operator, so matching
+            ' follows that operator, not Is reference identity.
+            If Bus = Line10Bus1 Then ClientsEnteringl10n1 = value
+            If Bus = Line10Bus2 Then ClientsEnteringl10n2 = value
+            If Bus = Line2Bus1 Then ClientsEnteringl2n1 = value
+            If Bus = Line2Bus2 Then ClientsEnteringl2n2 = value
+            If Bus = Line2Bus3 Then ClientsEnteringl2n3 = value
+            If Bus = Line4Bus1 Then ClientsEnteringl4n1 = value
+            If Bus = Line4Bus2 Then ClientsEnteringl4n2 = value
+            If Bus = Line4Bus3 Then ClientsEnteringl4n3 = value
+            If Bus = Line14Bus1 Then ClientsEnteringl14n1 = value
+            If Bus = Line14Bus2 Then ClientsEnteringl14n2 = value
+            If Bus = Line16Bus1 Then ClientsEnteringl16n1 = value
+            If Bus = Line16Bus2 Then ClientsEnteringl16n2 = value
+            If Bus = Line20Bus1 Then ClientsEnteringl20n1 = value
+            If Bus = Line20Bus2 Then ClientsEnteringl20n2 = value
+            If Bus = Line20Bus3 Then ClientsEnteringl20n3 = value
+            If Bus = Line20Bus4 Then ClientsEnteringl20n4 = value
+            If Bus = Line20Bus5 Then ClientsEnteringl20n5 = value
+            If Bus = Line20Bus6 Then ClientsEnteringl20n6 = value
+            If Bus = Line21Bus1 Then ClientsEnteringl21n1 = value
+            If Bus = Line30Bus1 Then ClientsEnteringl30n1 = value
+            If Bus = Line30Bus2 Then ClientsEnteringl30n2 = value
+            If Bus = Line30Bus3 Then ClientsEnteringl30n3 = value
+            If Bus = Line30Bus4 Then ClientsEnteringl30n4 = value
+            If Bus = Line33Bus1 Then ClientsEnteringl33n1 = value
+            If Bus = Line33Bus2 Then ClientsEnteringl33n2 = value
+            If Bus = Line33Bus3 Then ClientsEnteringl33n3 = value
+            If Bus = Line33Bus4 Then ClientsEnteringl33n4 = value
+            If Bus = Line33Bus5 Then ClientsEnteringl33n5 = value
+            If Bus = Line45Bus1 Then ClientsEnteringl45n1 = value
+            If Bus = Line45Bus2 Then ClientsEnteringl45n2 = value
+            If Bus = Line45Bus3 Then ClientsEnteringl45n3 = value
+            If Bus = Line45Bus4 Then ClientsEnteringl45n4 = value
+            If Bus = Line60Bus1 Then ClientsEnteringl60n1 = value
+            If Bus = Line60Bus2 Then ClientsEnteringl60n2 = value
+            If Bus = Line60Bus3 Then ClientsEnteringl60n3 = value
+            If Bus = Line115Bus1 Then ClientsEnteringl115n1 = value
+            If Bus = Line115Bus2 Then ClientsEnteringl115n2 = value
+            If Bus = Line204Bus1 Then ClientsEnteringl204n1 = value
+            If Bus = Line204Bus2 Then ClientsEnteringl204n2 = value
+            If Bus = Line204Bus3 Then ClientsEnteringl204n3 = value
+            If Bus = Line204Bus4 Then ClientsEnteringl204n4 = value
+            If Bus = Line217Bus1 Then ClientsEnteringl217n1 = value
+            If Bus = Line217Bus2 Then ClientsEnteringl217n2 = value
+            If Bus = Line220Bus1 Then ClientsEnteringl220n1 = value
+            If Bus = Line220Bus2 Then ClientsEnteringl220n2 = value
+            If Bus = Line233Bus1 Then ClientsEnteringl233n1 = value
+            If Bus = Line233Bus2 Then ClientsEnteringl233n2 = value
+            If Bus = Line233Bus3 Then ClientsEnteringl233n3 = value
+            If Bus = Line240Bus1 Then ClientsEnteringl240n1 = value
+            If Bus = Line250Bus1 Then ClientsEnteringl250n1 = value
+            If Bus = Line250Bus2 Then ClientsEnteringl250n2 = value
+            If Bus = Line430Bus1 Then ClientsEnteringl430n1 = value
+            If Bus = Line432Bus1 Then ClientsEnteringl432n1 = value
+            If Bus = Line434Bus1 Then ClientsEnteringl434n1 = value
+            If Bus = Line436Bus1 Then ClientsEnteringl436n1 = value
+            If Bus = Line534Bus1 Then ClientsEnteringl534n1 = value
+            If Bus = Line576Bus1 Then ClientsEnteringl576n1 = value
+        End Set
     End Property
 End Class

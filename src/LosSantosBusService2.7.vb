@@ -8,8 +8,8 @@ Partial Public Class LosSantosBusService2
     Inherits Script
 
     ''' <summary>
-    ''' Each of the three properties below maps a bus to its own backing field by testing the
-    ''' vehicle against every named bus slot in turn. The getter and setter lists must cover the
+    ''' Each of the two properties below, like IsTasked in LosSantosBusService2.8.vb, maps a bus to
+    ''' its own backing field by testing the vehicle against every named bus slot in turn. The getter and setter lists must cover the
     ''' same slots in the same order. A bus added to only one list either reads back a value it was
     ''' never given or has its writes dropped. A vehicle that matches no slot is untracked, and each
     ''' property has its own fallback for that case.
@@ -276,138 +276,6 @@ Partial Public Class LosSantosBusService2
             If Bus = Line534Bus1 Then NextStationIndexl534n1 = value
             If Bus = Line576Bus1 Then NextStationIndexl576n1 = value
 
-        End Set
-    End Property
-    ''' <summary>
-    ''' This is the flag for whether the bus already has a driving order, mapped per slot in the
-    ''' same way as Interval and NextStationIndex. The getter and setter lists here must also stay
-    ''' in step.
-    ''' </summary>
-    Property IsTasked(ByVal Bus As Vehicle) As Boolean
-        Get
-            ' The first match returns, so an earlier slot shadows a later one that holds the same
-            ' vehicle.
-            If Bus = Line10Bus1 Then Return IsTaskedl10n1
-            If Bus = Line10Bus2 Then Return IsTaskedl10n2
-            If Bus = Line2Bus1 Then Return IsTaskedl2n1
-            If Bus = Line2Bus2 Then Return IsTaskedl2n2
-            If Bus = Line2Bus3 Then Return IsTaskedl2n3
-            If Bus = Line4Bus1 Then Return IsTaskedl4n1
-            If Bus = Line4Bus2 Then Return IsTaskedl4n2
-            If Bus = Line4Bus3 Then Return IsTaskedl4n3
-            If Bus = Line14Bus1 Then Return IsTaskedl14n1
-            If Bus = Line14Bus2 Then Return IsTaskedl14n2
-            If Bus = Line16Bus1 Then Return IsTaskedl16n1
-            If Bus = Line16Bus2 Then Return IsTaskedl16n2
-            If Bus = Line20Bus1 Then Return IsTaskedl20n1
-            If Bus = Line20Bus2 Then Return IsTaskedl20n2
-            If Bus = Line20Bus3 Then Return IsTaskedl20n3
-            If Bus = Line20Bus4 Then Return IsTaskedl20n4
-            If Bus = Line20Bus5 Then Return IsTaskedl20n5
-            If Bus = Line20Bus6 Then Return IsTaskedl20n6
-            If Bus = Line21Bus1 Then Return IsTaskedl21n1
-            If Bus = Line30Bus1 Then Return IsTaskedl30n1
-            If Bus = Line30Bus2 Then Return IsTaskedl30n2
-            If Bus = Line30Bus3 Then Return IsTaskedl30n3
-            If Bus = Line30Bus4 Then Return IsTaskedl30n4
-            If Bus = Line33Bus1 Then Return IsTaskedl33n1
-            If Bus = Line33Bus2 Then Return IsTaskedl33n2
-            If Bus = Line33Bus3 Then Return IsTaskedl33n3
-            If Bus = Line33Bus4 Then Return IsTaskedl33n4
-            If Bus = Line33Bus5 Then Return IsTaskedl33n5
-            If Bus = Line45Bus1 Then Return IsTaskedl45n1
-            If Bus = Line45Bus2 Then Return IsTaskedl45n2
-            If Bus = Line45Bus3 Then Return IsTaskedl45n3
-            If Bus = Line45Bus4 Then Return IsTaskedl45n4
-            If Bus = Line60Bus1 Then Return IsTaskedl60n1
-            If Bus = Line60Bus2 Then Return IsTaskedl60n2
-            If Bus = Line60Bus3 Then Return IsTaskedl60n3
-            If Bus = Line115Bus1 Then Return IsTaskedl115n1
-            If Bus = Line115Bus2 Then Return IsTaskedl115n2
-            If Bus = Line204Bus1 Then Return IsTaskedl204n1
-            If Bus = Line204Bus2 Then Return IsTaskedl204n2
-            If Bus = Line204Bus3 Then Return IsTaskedl204n3
-            If Bus = Line204Bus4 Then Return IsTaskedl204n4
-            If Bus = Line217Bus1 Then Return IsTaskedl217n1
-            If Bus = Line217Bus2 Then Return IsTaskedl217n2
-            If Bus = Line220Bus1 Then Return IsTaskedl220n1
-            If Bus = Line220Bus2 Then Return IsTaskedl220n2
-            If Bus = Line233Bus1 Then Return IsTaskedl233n1
-            If Bus = Line233Bus2 Then Return IsTaskedl233n2
-            If Bus = Line233Bus3 Then Return IsTaskedl233n3
-            If Bus = Line240Bus1 Then Return IsTaskedl240n1
-            If Bus = Line250Bus1 Then Return IsTaskedl250n1
-            If Bus = Line250Bus2 Then Return IsTaskedl250n2
-            If Bus = Line430Bus1 Then Return IsTaskedl430n1
-            If Bus = Line432Bus1 Then Return IsTaskedl432n1
-            If Bus = Line434Bus1 Then Return IsTaskedl434n1
-            If Bus = Line436Bus1 Then Return IsTaskedl436n1
-            If Bus = Line534Bus1 Then Return IsTaskedl534n1
-            If Bus = Line576Bus1 Then Return IsTaskedl576n1
-            ' An untracked bus always reads as not tasked.
-            Return False
-        End Get
-        Set(ByVal value As Boolean)
-            ' Writes for an untracked bus are discarded. Setting True and then reading back still
-            ' gives False, so any check built on this flag never sees True for such a bus. A
-            ' vehicle in two slots has both flags set, but only the first is read.
-            If Bus = Line10Bus1 Then IsTaskedl10n1 = value
-            If Bus = Line10Bus2 Then IsTaskedl10n2 = value
-            If Bus = Line2Bus1 Then IsTaskedl2n1 = value
-            If Bus = Line2Bus2 Then IsTaskedl2n2 = value
-            If Bus = Line2Bus3 Then IsTaskedl2n3 = value
-            If Bus = Line4Bus1 Then IsTaskedl4n1 = value
-            If Bus = Line4Bus2 Then IsTaskedl4n2 = value
-            If Bus = Line4Bus3 Then IsTaskedl4n3 = value
-            If Bus = Line14Bus1 Then IsTaskedl14n1 = value
-            If Bus = Line14Bus2 Then IsTaskedl14n2 = value
-            If Bus = Line16Bus1 Then IsTaskedl16n1 = value
-            If Bus = Line16Bus2 Then IsTaskedl16n2 = value
-            If Bus = Line20Bus1 Then IsTaskedl20n1 = value
-            If Bus = Line20Bus2 Then IsTaskedl20n2 = value
-            If Bus = Line20Bus3 Then IsTaskedl20n3 = value
-            If Bus = Line20Bus4 Then IsTaskedl20n4 = value
-            If Bus = Line20Bus5 Then IsTaskedl20n5 = value
-            If Bus = Line20Bus6 Then IsTaskedl20n6 = value
-            If Bus = Line21Bus1 Then IsTaskedl21n1 = value
-            If Bus = Line30Bus1 Then IsTaskedl30n1 = value
-            If Bus = Line30Bus2 Then IsTaskedl30n2 = value
-            If Bus = Line30Bus3 Then IsTaskedl30n3 = value
-            If Bus = Line30Bus4 Then IsTaskedl30n4 = value
-            If Bus = Line33Bus1 Then IsTaskedl33n1 = value
-            If Bus = Line33Bus2 Then IsTaskedl33n2 = value
-            If Bus = Line33Bus3 Then IsTaskedl33n3 = value
-            If Bus = Line33Bus4 Then IsTaskedl33n4 = value
-            If Bus = Line33Bus5 Then IsTaskedl33n5 = value
-            If Bus = Line45Bus1 Then IsTaskedl45n1 = value
-            If Bus = Line45Bus2 Then IsTaskedl45n2 = value
-            If Bus = Line45Bus3 Then IsTaskedl45n3 = value
-            If Bus = Line45Bus4 Then IsTaskedl45n4 = value
-            If Bus = Line60Bus1 Then IsTaskedl60n1 = value
-            If Bus = Line60Bus2 Then IsTaskedl60n2 = value
-            If Bus = Line60Bus3 Then IsTaskedl60n3 = value
-            If Bus = Line115Bus1 Then IsTaskedl115n1 = value
-            If Bus = Line115Bus2 Then IsTaskedl115n2 = value
-            If Bus = Line204Bus1 Then IsTaskedl204n1 = value
-            If Bus = Line204Bus2 Then IsTaskedl204n2 = value
-            If Bus = Line204Bus3 Then IsTaskedl204n3 = value
-            If Bus = Line204Bus4 Then IsTaskedl204n4 = value
-            If Bus = Line217Bus1 Then IsTaskedl217n1 = value
-            If Bus = Line217Bus2 Then IsTaskedl217n2 = value
-            If Bus = Line220Bus1 Then IsTaskedl220n1 = value
-            If Bus = Line220Bus2 Then IsTaskedl220n2 = value
-            If Bus = Line233Bus1 Then IsTaskedl233n1 = value
-            If Bus = Line233Bus2 Then IsTaskedl233n2 = value
-            If Bus = Line233Bus3 Then IsTaskedl233n3 = value
-            If Bus = Line240Bus1 Then IsTaskedl240n1 = value
-            If Bus = Line250Bus1 Then IsTaskedl250n1 = value
-            If Bus = Line250Bus2 Then IsTaskedl250n2 = value
-            If Bus = Line430Bus1 Then IsTaskedl430n1 = value
-            If Bus = Line432Bus1 Then IsTaskedl432n1 = value
-            If Bus = Line434Bus1 Then IsTaskedl434n1 = value
-            If Bus = Line436Bus1 Then IsTaskedl436n1 = value
-            If Bus = Line534Bus1 Then IsTaskedl534n1 = value
-            If Bus = Line576Bus1 Then IsTaskedl576n1 = value
         End Set
     End Property
 End Class

@@ -45,6 +45,68 @@ Partial Public Class LosSantosBusService2
     Public Line250Bus2 As Vehicle
 
     ''' <summary>
+    ''' Driver ped of each bus slot, with the same suffixes as the other per-bus groups. Driver()
+    ''' hands them out by bus.
+    ''' </summary>
+    Public dl2n1 As Ped
+    Public dl2n2 As Ped
+    Public dl2n3 As Ped
+    Public dl4n1 As Ped
+    Public dl4n2 As Ped
+    Public dl4n3 As Ped
+    Public dl10n1 As Ped
+    Public dl10n2 As Ped
+    Public dl14n1 As Ped
+    Public dl14n2 As Ped
+    Public dl16n1 As Ped
+    Public dl16n2 As Ped
+    Public dl20n1 As Ped
+    Public dl20n2 As Ped
+    Public dl20n3 As Ped
+    Public dl20n4 As Ped
+    Public dl20n5 As Ped
+    Public dl20n6 As Ped
+    Public dl21n1 As Ped
+    Public dl30n1 As Ped
+    Public dl30n2 As Ped
+    Public dl30n3 As Ped
+    Public dl30n4 As Ped
+    Public dl33n1 As Ped
+    Public dl33n2 As Ped
+    Public dl33n3 As Ped
+    Public dl33n4 As Ped
+    Public dl33n5 As Ped
+    Public dl45n1 As Ped
+    Public dl45n2 As Ped
+    Public dl45n3 As Ped
+    Public dl45n4 As Ped
+    Public dl60n1 As Ped
+    Public dl60n2 As Ped
+    Public dl60n3 As Ped
+    Public dl115n1 As Ped
+    Public dl115n2 As Ped
+    Public dl204n1 As Ped
+    Public dl204n2 As Ped
+    Public dl204n3 As Ped
+    Public dl204n4 As Ped
+    Public dl217n1 As Ped
+    Public dl217n2 As Ped
+    Public dl220n1 As Ped
+    Public dl220n2 As Ped
+    Public dl233n1 As Ped
+    Public dl233n2 As Ped
+    Public dl233n3 As Ped
+    Public dl240n1 As Ped
+    Public dl250n1 As Ped
+    Public dl250n2 As Ped
+    Public dl430n1 As Ped
+    Public dl432n1 As Ped
+    Public dl434n1 As Ped
+    Public dl436n1 As Ped
+    Public dl534n1 As Ped
+    Public dl576n1 As Ped
+
+    ''' <summary>
     ''' Route point index last sent to a given bus, found by comparing the bus with each vehicle
     ''' field above in turn. A bus matching none of them reads as 0, and writing it changes nothing
     ''' and raises no error. Adding a bus means adding its vehicle field, its backing integer and a
@@ -357,9 +419,72 @@ Partial Public Class LosSantosBusService2
     ''' </summary>
     Public Property IsTasked(Bus As Vehicle) As Boolean
         Get
-
+            ' The first match returns, so an earlier slot shadows a later one that holds the same
+            ' vehicle.
+            If Bus = Line10Bus1 Then Return IsTaskedl10n1
+            If Bus = Line10Bus2 Then Return IsTaskedl10n2
+            If Bus = Line2Bus1 Then Return IsTaskedl2n1
+            If Bus = Line2Bus2 Then Return IsTaskedl2n2
+            If Bus = Line2Bus3 Then Return IsTaskedl2n3
+            If Bus = Line4Bus1 Then Return IsTaskedl4n1
+            If Bus = Line4Bus2 Then Return IsTaskedl4n2
+            If Bus = Line4Bus3 Then Return IsTaskedl4n3
+            If Bus = Line14Bus1 Then Return IsTaskedl14n1
+            If Bus = Line14Bus2 Then Return IsTaskedl14n2
+            If Bus = Line16Bus1 Then Return IsTaskedl16n1
+            If Bus = Line16Bus2 Then Return IsTaskedl16n2
+            If Bus = Line20Bus1 Then Return IsTaskedl20n1
+            If Bus = Line20Bus2 Then Return IsTaskedl20n2
+            If Bus = Line20Bus3 Then Return IsTaskedl20n3
+            If Bus = Line20Bus4 Then Return IsTaskedl20n4
+            If Bus = Line20Bus5 Then Return IsTaskedl20n5
+            If Bus = Line20Bus6 Then Return IsTaskedl20n6
+            If Bus = Line21Bus1 Then Return IsTaskedl21n1
+            If Bus = Line30Bus1 Then Return IsTaskedl30n1
+            If Bus = Line30Bus2 Then Return IsTaskedl30n2
+            If Bus = Line30Bus3 Then Return IsTaskedl30n3
+            If Bus = Line30Bus4 Then Return IsTaskedl30n4
+            If Bus = Line33Bus1 Then Return IsTaskedl33n1
+            If Bus = Line33Bus2 Then Return IsTaskedl33n2
+            If Bus = Line33Bus3 Then Return IsTaskedl33n3
+            If Bus = Line33Bus4 Then Return IsTaskedl33n4
+            If Bus = Line33Bus5 Then Return IsTaskedl33n5
+            If Bus = Line45Bus1 Then Return IsTaskedl45n1
+            If Bus = Line45Bus2 Then Return IsTaskedl45n2
+            If Bus = Line45Bus3 Then Return IsTaskedl45n3
+            If Bus = Line45Bus4 Then Return IsTaskedl45n4
+            If Bus = Line60Bus1 Then Return IsTaskedl60n1
+            If Bus = Line60Bus2 Then Return IsTaskedl60n2
+            If Bus = Line60Bus3 Then Return IsTaskedl60n3
+            If Bus = Line115Bus1 Then Return IsTaskedl115n1
+            If Bus = Line115Bus2 Then Return IsTaskedl115n2
+            If Bus = Line204Bus1 Then Return IsTaskedl204n1
+            If Bus = Line204Bus2 Then Return IsTaskedl204n2
+            If Bus = Line204Bus3 Then Return IsTaskedl204n3
+            If Bus = Line204Bus4 Then Return IsTaskedl204n4
+            If Bus = Line217Bus1 Then Return IsTaskedl217n1
+            If Bus = Line217Bus2 Then Return IsTaskedl217n2
+            If Bus = Line220Bus1 Then Return IsTaskedl220n1
+            If Bus = Line220Bus2 Then Return IsTaskedl220n2
+            If Bus = Line233Bus1 Then Return IsTaskedl233n1
+            If Bus = Line233Bus2 Then Return IsTaskedl233n2
+            If Bus = Line233Bus3 Then Return IsTaskedl233n3
+            If Bus = Line240Bus1 Then Return IsTaskedl240n1
+            If Bus = Line250Bus1 Then Return IsTaskedl250n1
+            If Bus = Line250Bus2 Then Return IsTaskedl250n2
+            If Bus = Line430Bus1 Then Return IsTaskedl430n1
+            If Bus = Line432Bus1 Then Return IsTaskedl432n1
+            If Bus = Line434Bus1 Then Return IsTaskedl434n1
+            If Bus = Line436Bus1 Then Return IsTaskedl436n1
+            If Bus = Line534Bus1 Then Return IsTaskedl534n1
+            If Bus = Line576Bus1 Then Return IsTaskedl576n1
+            ' An untracked bus always reads as not tasked.
+            Return False
         End Get
         Set(value As Boolean)
+            ' Writes for an untracked bus are discarded. Setting True and then reading back still
+            ' gives False, so any check built on this flag never sees True for such a bus. A
+            ' vehicle in two slots has both flags set, but only the first is read.
             ' Same independent checks as the index setter, so every field holding this vehicle
             ' receives the flag.
             If Bus = Line10Bus1 Then
