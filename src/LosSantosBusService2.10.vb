@@ -1111,7 +1111,4 @@ Partial Public Class LosSantosBusService2
 
     End Sub
 
-    Public Function StationHeading(ByVal Station As GTA.Math.Vector3) As Single
-        ' filled by issue 3
-    End Function
 End Class

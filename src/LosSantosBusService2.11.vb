@@ -327,11 +327,90 @@ Partial Public Class LosSantosBusService2
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' Runs every RefreshTime ticks over WorkingBusesCurrent. A bus at a stop lets riders off and
+    ''' on and departs after WaitTime seconds. A driving bus is sent to its next stop, through
+    ''' FixTrack where the track is in a problem state, and arrives within 13 units of it. A bus
+    ''' that has not arrived NextStationTimeOut seconds after TimerSet is moved onto its stop when
+    ''' out of view, since buses out of range have no driver, and is tasked again when in view.
+    ''' </summary>
     Public Sub TaskBusesToFollowStationSeries()
-        ' filled by issue 4
+        For Each Bus As Vehicle In WorkingBusesCurrent
+            If Entity.Exists(Bus) Then
+                If ShouldWork(Bus) = False Then
+                    ' Out of service: deleted with its driver and riders once out of view.
+                    If Not IsInRange(Bus.Position) Then
+                        For Each passenger As Ped In Bus.Passengers
+                            passenger.Delete()
+                        Next
+                        Bus.GetPedOnSeat(VehicleSeat.Driver).Delete()
+                        Bus.Delete()
+                    End If
+                ElseIf IsStopped(Bus) Then
+                    ToggleBlinker(Bus, True)
+                    ClientExitBus(Bus)
+                    ClientEnterBus(Bus)
+                    CheckClientEnteringBus(Bus)
+                    Interval(Bus) = Interval(Bus) + RefreshTime
+                    If Interval(Bus) >= WaitTime * 30 And ExitNumber(Bus) = 0 And ClientsEntering(Bus) = False Then
+                        RegroupBusSeats(Bus)
+                        ToggleBlinker(Bus, False)
+                        Interval(Bus) = 0
+                        IsStopped(Bus) = False
+                        IsTasked(Bus) = False
+                        LastTaskedFixIndex(Bus) = 0
+                    End If
+                Else
+                    Dim Station As Vector3 = NextStation(NextStationIndex(Bus), Line(Bus))
+                    If TimerSet(Bus) = 0 Then
+                        TimerSet(Bus) = Timer
+                    End If
+                    If Bus.Position.DistanceTo(Station) > 13.0F And Timer - TimerSet(Bus) > NextStationTimeOut * 30 Then
+                        If Not IsInRange(Bus.Position) Then
+                            Bus.Position = Station
+                            Bus.Heading = StationHeading(Station)
+                        Else
+                            IsTasked(Bus) = False
+                            LastTaskedFixIndex(Bus) = 0
+                            TimerSet(Bus) = Timer
+                        End If
+                    End If
+                    If Bus.Position.DistanceTo(Station) <= 13.0F Then
+                        ' Arrival: the driver holds at the stop while riders get off and on.
+                        If NextStationIndex(Bus) >= TerminalStationIndex(Line(Bus)) Then
+                            NextStationIndex(Bus) = 0
+                        Else
+                            NextStationIndex(Bus) = NextStationIndex(Bus) + 1
+                        End If
+                        IsStopped(Bus) = True
+                        Interval(Bus) = 0
+                        TimerSet(Bus) = 0
+                        IsTasked(Bus) = False
+                        LastTaskedFixIndex(Bus) = 0
+                        Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, Station, Radius, SpeedNear, DrivingStyleNearWait)
+                    ElseIf IsTasked(Bus) = False Then
+                        If IsTrackInProblem(NextStationIndex(Bus), Line(Bus)) Then
+                            FixTrack(Bus)
+                        Else
+                            Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, Station, Radius, Speed, DrivingStyle)
+                            IsTasked(Bus) = True
+                        End If
+                    ElseIf IsNear(Bus, Station) Then
+                        Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, Station, Radius, SpeedNear, DrivingStyleNear)
+                    End If
+                End If
+                If Entity.Exists(Bus) Then
+                    SpawnClientsInBus(Bus)
+                    ClearBusOutOfRange(Bus)
+                End If
+            End If
+        Next
     End Sub
 
+    ''' <summary>
+    ''' True while the bus stands at its current stop, the one CurrentStationIndex names.
+    ''' </summary>
     Public Function finaltask(ByVal Bus As Vehicle) As Boolean
-        ' filled by issue 4
+        Return IsStopped(Bus) And Bus.Position.DistanceTo(NextStation(CurrentStationIndex(Bus), Line(Bus))) <= 13.0F
     End Function
 End Class

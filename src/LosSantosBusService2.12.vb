@@ -824,7 +824,72 @@ Partial Public Class LosSantosBusService2
 
 
 #End Region
+    ''' <summary>
+    ''' Refills the bus slots that hold no existing bus, from the Buses snapshot of AddBuses. A new
+    ''' bus is created at origin and then placed on a stop out of view in the player's zone, as if
+    ''' it had just arrived there. One that cannot be placed now is deleted again and tried at a
+    ''' later refresh. Its driver comes from FixDriverDespawn once it is in range.
+    ''' </summary>
     Public Sub SpawnBuses()
-        ' filled by issue 3
+        Dim SpawnedCount As Integer = 0
+        For Each bus As Vehicle In Buses
+            If Entity.Exists(bus) Then
+                SpawnedCount = SpawnedCount + 1
+            End If
+        Next
+        For Each bus As Vehicle In Buses
+            If Not Entity.Exists(bus) Then
+                ' An empty slot (Nothing) is always tried. A slot that held a bus before is refilled
+                ' only while its line serves the player's zone and works now.
+                If bus Is Nothing OrElse (IsLineInZone(Line(bus)) And ShouldWork(bus) And SpawnedCount < MaxSpawnedBuses) Then
+                    ' Nothing matches the earliest empty slot in SpawnBus's order, which is the
+                    ' order of Buses, so each empty entry fills one slot.
+                    SpawnBus(bus, origin, 0)
+                    Dim NewBus As Vehicle = SpawnedBus
+                    Dim StationIndex As Integer
+                    If Number(NewBus) = 1 Or Not Entity.Exists(FirstBus(Line(NewBus))) Then
+                        StationIndex = FreeNextSpawnStationIndex(Line(NewBus))
+                    Else
+                        ' The slot's place in rhythm behind the first bus, as DeleteNotInRithmeBuses
+                        ' reckons it.
+                        StationIndex = (NextStationIndex(FirstBus(Line(NewBus))) - 1 + ((Number(NewBus) - 1) * (TerminalStationIndex(Line(NewBus)) / MaxBusNumber(Line(NewBus)))))
+                        If StationIndex > TerminalStationIndex(Line(NewBus)) Then
+                            StationIndex = StationIndex - TerminalStationIndex(Line(NewBus))
+                        End If
+                    End If
+                    Dim Station As Vector3 = NextStation(StationIndex, Line(NewBus))
+                    If Not IsLineInZone(Line(NewBus)) Or Not ShouldWork(NewBus) Or IsInRange(Station) Or Station.DistanceTo(Game.Player.Character.Position) > RadiuszoneRadius(Game.Player.Character) Then
+                        NewBus.Delete()
+                    Else
+                        NewBus.Position = Station
+                        NewBus.Heading = StationHeading(Station)
+                        NewBus.Livery = LiveryNumber(NewBus)
+                        If StationIndex >= TerminalStationIndex(Line(NewBus)) Then
+                            NextStationIndex(NewBus) = 0
+                        Else
+                            NextStationIndex(NewBus) = StationIndex + 1
+                        End If
+                        IsStopped(NewBus) = True
+                        IsTasked(NewBus) = False
+                        LastTaskedFixIndex(NewBus) = 0
+                        Interval(NewBus) = 0
+                        ExitNumber(NewBus) = 0
+                        TimerSet(NewBus) = 0
+                        ClientsEntering(NewBus) = False
+                        SpawnedCount = SpawnedCount + 1
+                    End If
+                End If
+            End If
+        Next
     End Sub
+
+    ''' <summary>
+    ''' The heading in degrees of the road at a stop, asked of the game's closest vehicle node.
+    ''' </summary>
+    Public Function StationHeading(ByVal Station As Vector3) As Single
+        Dim NodePosition As New OutputArgument()
+        Dim NodeHeading As New OutputArgument()
+        Native.Function.Call(Hash.GET_CLOSEST_VEHICLE_NODE_WITH_HEADING, Station.X, Station.Y, Station.Z, NodePosition, NodeHeading, 1, 3.0F, 0)
+        Return NodeHeading.GetResult(Of Single)()
+    End Function
 End Class

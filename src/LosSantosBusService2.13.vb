@@ -359,10 +359,131 @@ Partial Public Class LosSantosBusService2
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' While the player rides a bus of the service and does not drive it, the skip key makes a
+    ''' bus standing at a stop leave at the next refresh, and puts a driving bus onto the chosen
+    ''' stop, which the arrow controls move from the next stop up to the next terminal.
+    ''' </summary>
     Public Sub SkipTrack()
-        ' filled by issue 5
+        Dim Bus As Vehicle = Game.Player.Character.LastVehicle
+        If Game.Player.Character.IsInVehicle And WorkingBuses.Contains(Bus) And Bus.GetPedOnSeat(VehicleSeat.Driver) <> Game.Player.Character Then
+            If IsStopped(Bus) Then
+                ShowSkipWaitingHint = True
+                ShowSkipTrackHint = False
+                Hinted = False
+                DisplayHelpTextThisFrame("Press " & SkipWaitingKey.ToString() & " to skip waiting")
+                If Game.IsControlJustPressed(2, SkipWaitingKey) Then
+                    Interval(Bus) = WaitTime * 30
+                    ExitNumber(Bus) = 0
+                End If
+            Else
+                ShowSkipWaitingHint = False
+                ShowSkipTrackHint = True
+                If Hinted = False Then
+                    ChoosenStationIndex = NextStationIndex(Bus)
+                    Hinted = True
+                End If
+                If SkipToSpecificStop Then
+                    If Game.IsControlJustPressed(2, Control.PhoneRight) And Not IsTerminal(ChoosenStationIndex, Line(Bus)) Then
+                        ChoosenStationIndex = ChoosenStationIndex + 1
+                    End If
+                    If Game.IsControlJustPressed(2, Control.PhoneLeft) And ChoosenStationIndex > NextStationIndex(Bus) Then
+                        ChoosenStationIndex = ChoosenStationIndex - 1
+                    End If
+                Else
+                    ChoosenStationIndex = NextStationIndex(Bus)
+                End If
+                DisplayHelpTextThisFrame("Press " & SkipWaitingKey.ToString() & " to skip to " & StationName(NextStation(ChoosenStationIndex, Line(Bus))))
+                If Game.IsControlJustPressed(2, SkipWaitingKey) Then
+                    Bus.Position = NextStation(ChoosenStationIndex, Line(Bus))
+                    Bus.Heading = StationHeading(NextStation(ChoosenStationIndex, Line(Bus)))
+                    NextStationIndex(Bus) = ChoosenStationIndex
+                    IsTasked(Bus) = False
+                    LastTaskedFixIndex(Bus) = 0
+                    Hinted = False
+                End If
+            End If
+        Else
+            ShowSkipWaitingHint = False
+            ShowSkipTrackHint = False
+            Hinted = False
+        End If
     End Sub
+    ''' <summary>
+    ''' While the player is on foot within DisplayRadius of a stop that a service line serves, draws
+    ''' a board like BusDisplayInBus: the stop's name, then one of the lines serving it, in turn
+    ''' every 150 ticks, with the terminal it heads for and how many stops away its nearest bus is.
+    ''' </summary>
     Public Sub BusDisplay()
-        ' filled by issue 6
+        ShowDisplay = False
+        If Game.Player.Character.IsInVehicle Then
+            Exit Sub
+        End If
+        Dim Station As Vector3
+        Dim Found As Boolean = False
+        For Each bus As Vehicle In WorkingBuses
+            For i As Integer = 0 To TerminalStationIndex(Line(bus))
+                Dim st As Vector3 = NextStation(i, Line(bus))
+                If st.DistanceTo(Game.Player.Character.Position) <= DisplayRadius And (Found = False OrElse st.DistanceTo(Game.Player.Character.Position) < Station.DistanceTo(Game.Player.Character.Position)) Then
+                    Station = st
+                    Found = True
+                End If
+            Next
+        Next
+        If Found = False Then
+            Exit Sub
+        End If
+        ' The lines serving the stop, each with the stop's index on its route.
+        Dim Lines As New List(Of Integer)
+        Dim Indexes As New List(Of Integer)
+        For Each bus As Vehicle In WorkingBuses
+            If Not Lines.Contains(Line(bus)) Then
+                For i As Integer = 0 To TerminalStationIndex(Line(bus))
+                    If NextStation(i, Line(bus)) = Station And Not Lines.Contains(Line(bus)) Then
+                        Lines.Add(Line(bus))
+                        Indexes.Add(i)
+                    End If
+                Next
+            End If
+        Next
+        ShowDisplay = True
+        NumberOfLinesInStation = Lines.Count
+        If Timer Mod 150 = 0 Then
+            ChoosenBus = ChoosenBus + 1
+        End If
+        If ChoosenBus > NumberOfLinesInStation Or ChoosenBus < 1 Then
+            ChoosenBus = 1
+        End If
+        Dim ln As Integer = Lines(ChoosenBus - 1)
+        Dim StationIndex As Integer = Indexes(ChoosenBus - 1)
+        Dim tterm As Integer = StationIndex
+        While IsTerminal(tterm, ln) = False
+            tterm += 1
+        End While
+        ' Stops from each bus of the line to this stop along the route; the nearest bus counts.
+        Dim StopsAway As Integer = -1
+        For Each bus As Vehicle In WorkingBuses
+            If Line(bus) = ln Then
+                Dim away As Integer = (StationIndex - CurrentStationIndex(bus) + TerminalStationIndex(ln) + 1) Mod (TerminalStationIndex(ln) + 1)
+                If StopsAway = -1 Or away < StopsAway Then
+                    StopsAway = away
+                End If
+            End If
+        Next
+        Dim displayba As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
+        displayba.Draw()
+        Dim guisn As New UIText(StationName(Station), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        guisn.Draw()
+        If ln > 1 And ln < 300 Then
+            Dim titul As New UIText(ln, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
+            titul.Draw()
+        ElseIf ln > 300 And ln < 700 Then
+            Dim titul As New UIText(ln, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
+            titul.Draw()
+        End If
+        Dim guiterm As New UIText(StationName(NextStation(tterm, ln)), New Point(DisplayX + 256, DisplayY + 85), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        guiterm.Draw()
+        Dim guiaway As New UIText(StopsAway & " stops away", New Point(DisplayX + 256, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        guiaway.Draw()
     End Sub
 End Class
