@@ -41,7 +41,6 @@ Namespace GTA
                         Dim d As Vector3 = stepped - v.Position
                         v.Heading = CSng(System.Math.Atan2(-d.X, d.Y) * 180 / System.Math.PI)
                         v.OwnPosition = stepped
-                        v.OpenDoors.Clear()
                     End If
                 ElseIf t.EnterTarget IsNot Nothing Then
                     Dim target As Vehicle = t.EnterTarget
