@@ -388,7 +388,9 @@ Partial Public Class LosSantosBusService2
                         IsTasked(Bus) = False
                         LastTaskedFixIndex(Bus) = 0
                         Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, Station, Radius, SpeedNear, DrivingStyleNearWait)
-                    ElseIf IsTasked(Bus) = False Then
+                    ElseIf IsTasked(Bus) = False And Bus.IsSeatFree(VehicleSeat.Driver) = False Then
+                        ' Only a bus with a driver is tasked, so a detour chain starts on its first
+                        ' leg once FixDriverDespawn gives the bus a driver.
                         If IsTrackInProblem(NextStationIndex(Bus), Line(Bus)) Then
                             FixTrack(Bus)
                         Else
