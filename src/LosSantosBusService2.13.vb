@@ -397,6 +397,8 @@ Partial Public Class LosSantosBusService2
                 If Game.IsControlJustPressed(2, SkipWaitingKey) Then
                     Bus.Position = NextStation(ChoosenStationIndex, Line(Bus))
                     Bus.Heading = StationHeading(NextStation(ChoosenStationIndex, Line(Bus)))
+                    ' The driver drops the task to the stop it was heading for, so the bus stays.
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.ClearAll()
                     NextStationIndex(Bus) = ChoosenStationIndex
                     IsTasked(Bus) = False
                     LastTaskedFixIndex(Bus) = 0
