@@ -29,6 +29,8 @@ Public Class DisplayTests
         Next
         Assert.Contains(True, shown)
         Assert.Contains(False, shown)
+        svc.RunUntil(Function() Not svc.Script.IsStopped(bus), 900)
+        Assert.Equal({"Oeuvre Galaxy", "Vinewood Plaza", "Spanish Ave", "Portola Dr"}, svc.Host.Drawn.Skip(4))
     End Sub
 
     <Fact>
@@ -62,10 +64,12 @@ Public Class DisplayTests
         Dim lines As New List(Of String)
         For i As Integer = 1 To 300
             svc.Host.RunFrame()
+            If lines.Count > 0 AndAlso lines.Last() <> svc.Host.Drawn(2) Then
+                Assert.Equal(0, (CInt(svc.Field("Timer")) - 1) Mod 150)
+            End If
             lines.Add(svc.Host.Drawn(2))
         Next
         Assert.Equal({"10", "2"}, lines.Distinct().OrderByDescending(Function(l) l.Length))
-        Assert.InRange(lines.Where(Function(l) l = "2").Count(), 140, 160)
     End Sub
 
     Private Shared Sub Press(svc As Service)

@@ -49,12 +49,17 @@ Public Class Service
     End Function
 
     ''' <summary>
-    ''' The bus arrives at the stop and opens its doors, and the player's features have started;
-    ''' the player waits 7 units away.
+    ''' The bus, with riders on its interior seats, arrives at the stop and opens its doors, and the
+    ''' player's features have started; the player waits 7 units away.
     ''' </summary>
-    Public Function StandingBus(line As Integer, index As Integer) As Vehicle
+    Public Function StandingBus(line As Integer, index As Integer, Optional riders As Integer = 0) As Vehicle
         Host.PlacePlayer(Stop_(line, index) + New Vector3(7, 0, 0))
         Dim bus As Vehicle = DrivingBus(line, index)
+        Dim interior As VehicleSeat() = {VehicleSeat.ExtraSeat2, VehicleSeat.ExtraSeat3, VehicleSeat.ExtraSeat4, VehicleSeat.ExtraSeat5, VehicleSeat.ExtraSeat7,
+            VehicleSeat.ExtraSeat8, VehicleSeat.ExtraSeat9, VehicleSeat.ExtraSeat10, VehicleSeat.ExtraSeat11, VehicleSeat.ExtraSeat12}
+        For Each seat As VehicleSeat In interior.Take(riders)
+            bus.CreateRandomPedOnSeat(seat)
+        Next
         RunUntil(Function() bus.IsDoorOpen(VehicleDoor.FrontLeftDoor) And CInt(Field("Timer")) > 30 * CInt(Field("FeatureBegin")) + 150, 600)
         Return bus
     End Function

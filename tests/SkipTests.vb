@@ -16,14 +16,15 @@ Public Class SkipTests
     End Function
 
     <Fact>
-    Public Sub TheSkipKeyMakesAStandingBusLeaveAtTheNextRefresh()
+    Public Sub TheSkipKeyMakesAStandingBusLeaveAtTheNextRefreshWithRidersStillToGetOff()
         Dim svc As New Service("TIMEBEFORESTART=1")
-        Dim bus As Vehicle = svc.StandingBus(10, 5)
+        Dim bus As Vehicle = svc.StandingBus(10, 9, 10)
         svc.Player.SetIntoVehicle(bus, VehicleSeat.Passenger)
         svc.Host.RunFrame()
         Assert.Equal("Press G to skip waiting", svc.Host.HelpText)
         Press(svc, G)
         svc.RunUntil(Function() Not svc.Script.IsStopped(bus), 30)
+        Assert.True(bus.PassengerCount > 1)
     End Sub
 
     <Fact>
