@@ -39,7 +39,7 @@ Public Class DisplayTests
         svc.DrivingBus(10, 5, 500)
         svc.Host.PlacePlayer(svc.Stop_(10, 8) + New Vector3(5, 5, 0))
         svc.Host.RunFrames(300)
-        Press(svc)
+        svc.Press(GTA.Control.Context)
         Assert.Empty(svc.Host.Drawn)
         svc.SetPremium()
         svc.Host.RunFrame()
@@ -48,7 +48,7 @@ Public Class DisplayTests
         svc.Host.RunFrame()
         Assert.Empty(svc.Host.Drawn)
         svc.Host.PlacePlayer(svc.Stop_(10, 8))
-        Press(svc)
+        svc.Press(GTA.Control.Context)
         Assert.Empty(svc.Host.Drawn)
     End Sub
 
@@ -60,7 +60,7 @@ Public Class DisplayTests
         svc.Host.PlacePlayer(svc.Stop_(10, 5))
         svc.SetPremium()
         svc.Host.RunFrames(300)
-        Press(svc)
+        svc.Press(GTA.Control.Context)
         Dim lines As New List(Of String)
         For i As Integer = 1 To 300
             svc.Host.RunFrame()
@@ -70,11 +70,5 @@ Public Class DisplayTests
             lines.Add(svc.Host.Drawn(2))
         Next
         Assert.Equal({"10", "2"}, lines.Distinct().OrderByDescending(Function(l) l.Length))
-    End Sub
-
-    Private Shared Sub Press(svc As Service)
-        svc.Host.RunFrames(4)
-        svc.Host.Hold(GTA.Control.Context, 1)
-        svc.Host.RunFrames(2)
     End Sub
 End Class

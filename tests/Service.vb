@@ -71,6 +71,12 @@ Public Class Service
         Host.Hold(Control.Enter, 0)
     End Sub
 
+    ''' <summary>Presses a control (or a key as Control) for one frame and lets it go.</summary>
+    Public Sub Press(control As GTA.Control)
+        Host.Hold(control, 1)
+        Host.RunFrames(2)
+    End Sub
+
     Public Function Field(name As String) As Object
         Return GetType(LosSantosBusService2.LosSantosBusService2).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Script)
     End Function

@@ -2,11 +2,6 @@
 Public Class SkipTests
     Private Shared ReadOnly G As GTA.Control = CType(System.Windows.Forms.Keys.G, GTA.Control)
 
-    Private Shared Sub Press(svc As Service, control As GTA.Control)
-        svc.Host.Hold(control, 1)
-        svc.Host.RunFrames(2)
-    End Sub
-
     ''' <summary>The player rides a line 10 bus driving to the stop, and the skip hint is up.</summary>
     Private Shared Function Riding(svc As Service, index As Integer) As Vehicle
         Dim bus As Vehicle = svc.DrivingBus(10, index, 500)
@@ -22,7 +17,7 @@ Public Class SkipTests
         svc.Player.SetIntoVehicle(bus, VehicleSeat.Passenger)
         svc.Host.RunFrame()
         Assert.Equal("Press G to skip waiting", svc.Host.HelpText)
-        Press(svc, G)
+        svc.Press(G)
         svc.RunUntil(Function() Not svc.Script.IsStopped(bus), 30)
         Assert.True(bus.PassengerCount > 1)
     End Sub
@@ -32,11 +27,11 @@ Public Class SkipTests
         Dim svc As New Service("TIMEBEFORESTART=1")
         Dim bus As Vehicle = Riding(svc, 5)
         Assert.Equal("Press G to skip to Alta", svc.Host.HelpText)
-        Press(svc, GTA.Control.PhoneRight)
-        Press(svc, GTA.Control.PhoneRight)
-        Press(svc, GTA.Control.PhoneLeft)
+        svc.Press(GTA.Control.PhoneRight)
+        svc.Press(GTA.Control.PhoneRight)
+        svc.Press(GTA.Control.PhoneLeft)
         Assert.Equal("Press G to skip to Oeuvre Galaxy", svc.Host.HelpText)
-        Press(svc, G)
+        svc.Press(G)
         svc.RunUntil(Function() svc.Script.IsStopped(bus), 30)
         Assert.True(bus.Position.DistanceTo(svc.Stop_(10, 6)) <= 13)
         Assert.Equal(7, svc.Script.NextStationIndex(bus))
@@ -49,10 +44,10 @@ Public Class SkipTests
     Public Sub TheChosenStopStaysBetweenTheNextStopAndTheTerminal()
         Dim svc As New Service("TIMEBEFORESTART=1")
         Riding(svc, 8)
-        Press(svc, GTA.Control.PhoneLeft)
+        svc.Press(GTA.Control.PhoneLeft)
         Assert.Equal("Press G to skip to Spanish Ave", svc.Host.HelpText)
-        Press(svc, GTA.Control.PhoneRight)
-        Press(svc, GTA.Control.PhoneRight)
+        svc.Press(GTA.Control.PhoneRight)
+        svc.Press(GTA.Control.PhoneRight)
         Assert.Equal("Press G to skip to Portola Dr", svc.Host.HelpText)
     End Sub
 
@@ -61,7 +56,7 @@ Public Class SkipTests
         Dim svc As New Service("TIMEBEFORESTART=1", "SKIPTOSPECIFICSTOP=False")
         svc.SetPremium()
         Riding(svc, 5)
-        Press(svc, GTA.Control.PhoneRight)
+        svc.Press(GTA.Control.PhoneRight)
         Assert.Equal("Press G to skip to Alta", svc.Host.HelpText)
     End Sub
 End Class
