@@ -441,9 +441,10 @@ Partial Public Class LosSantosBusService2
         For Each bus As Vehicle In WorkingBuses
             If Not Lines.Contains(Line(bus)) Then
                 For i As Integer = 0 To TerminalStationIndex(Line(bus))
-                    If NextStation(i, Line(bus)) = Station And Not Lines.Contains(Line(bus)) Then
+                    If NextStation(i, Line(bus)) = Station Then
                         Lines.Add(Line(bus))
                         Indexes.Add(i)
+                        Exit For
                     End If
                 Next
             End If
@@ -453,7 +454,7 @@ Partial Public Class LosSantosBusService2
         If Timer Mod 150 = 0 Then
             ChoosenBus = ChoosenBus + 1
         End If
-        If ChoosenBus > NumberOfLinesInStation Or ChoosenBus < 1 Then
+        If ChoosenBus > NumberOfLinesInStation Then
             ChoosenBus = 1
         End If
         Dim ln As Integer = Lines(ChoosenBus - 1)

@@ -114,7 +114,6 @@ Namespace GTA
         Friend OwnPosition As Vector3
         Friend AttachedTo As Entity
         Friend AttachOffset As Vector3
-        Friend NoLongerNeeded As Boolean
         Public Property Heading As Single
         Public Property Model As Model
         Public Property IsVisible As Boolean = True
@@ -174,8 +173,8 @@ Namespace GTA
             AttachedTo = Nothing
         End Sub
 
+        ''' <summary>The stand-in world has no clean-up for the game to hand the entity to.</summary>
         Public Sub MarkAsNoLongerNeeded()
-            NoLongerNeeded = True
         End Sub
 
         Public Overridable Sub Delete()
@@ -350,12 +349,10 @@ Namespace GTA
         Friend DriveTarget As Vector3?
         Friend DriveRadius As Single
         Friend DriveSpeed As Single
-        Friend DrivingStyle As Integer
         Friend EnterTarget As Vehicle
         Friend EnterSeat As VehicleSeat
         Friend EnterFramesLeft As Integer
         Friend EnterSpeed As Single
-        Friend Animation As String
 
         Friend Sub New(owner As Ped)
             Me.owner = owner
@@ -366,7 +363,6 @@ Namespace GTA
             DriveTarget = target
             DriveRadius = radius
             DriveSpeed = speed
-            Me.DrivingStyle = drivingstyle
         End Sub
 
         ''' <summary>The ped walks to the vehicle and is seated when it gets there (timeout in ms, -1 none).</summary>
@@ -384,14 +380,13 @@ Namespace GTA
             If owner.CurrentVehicle = vehicle Then owner.LeaveSeat()
         End Sub
 
+        ''' <summary>The stand-in has no renderer, so an animation shows nothing.</summary>
         Public Sub PlayAnimation(animDict As String, animName As String)
-            Animation = animDict & "/" & animName
         End Sub
 
         Public Sub ClearAll()
             DriveTarget = Nothing
             EnterTarget = Nothing
-            Animation = Nothing
         End Sub
     End Class
 End Namespace
