@@ -199,7 +199,7 @@ Partial Public Class LosSantosBusService2
     Dim VinewoodPlazaWest1 As New Vector3(543, 154, 99)
     Dim LSTattoos1 As New Vector3(1298, -1639, 51)
     Dim BilingsgateMotel1 As New Vector3(584, -1711, 29)
-    Dim PublicLibrary1 As New Vector3(192, 1578, 29)
+    Dim PublicLibrary1 As New Vector3(192, -1578, 29)
     Dim DavisMegaMall1 As New Vector3(-13, -1692, 28)
     Dim DavisMegaMall2 As New Vector3(-41, -1721, 28)
     Dim PublicLibrary2 As New Vector3(281, -1550, 29)

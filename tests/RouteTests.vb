@@ -4,11 +4,11 @@ Public Class RouteTests
     Public Sub ABusDrivesToItsStopStandsWithDoorsOpenDepartsAfterWaitTimeAndGoesOn()
         Dim svc As New Service("TIMEBEFORESTART=1", "WAITTIME=4")
         Dim s = svc.Script
-        svc.Host.PlacePlayer(New Vector3(128, -534, 40))
-        Dim bus As Vehicle = svc.DrivingBus(10, 5, 200)
+        svc.Host.PlacePlayer(New Vector3(290, -1560, 30))
+        Dim bus As Vehicle = svc.DrivingBus(115, 5, 200)
         svc.RunUntil(Function() s.IsStopped(bus), 900)
         Assert.Equal(6, s.NextStationIndex(bus))
-        Assert.True(bus.Position.DistanceTo(svc.Stop_(10, 5)) <= 13)
+        Assert.True(bus.Position.DistanceTo(svc.Stop_(115, 5)) <= 13)
         svc.Host.RunFrames(31)
         Assert.True(bus.IsDoorOpen(VehicleDoor.FrontLeftDoor) And bus.RightIndicatorLightOn)
         Assert.True(s.finaltask(bus))
@@ -17,7 +17,7 @@ Public Class RouteTests
         Assert.False(bus.RightIndicatorLightOn)
         svc.RunUntil(Function() s.IsStopped(bus), 900)
         Assert.Equal(7, s.NextStationIndex(bus))
-        Assert.True(bus.Position.DistanceTo(svc.Stop_(10, 6)) <= 13)
+        Assert.True(bus.Position.DistanceTo(svc.Stop_(115, 6)) <= 13)
     End Sub
 
     <Fact>
@@ -75,5 +75,18 @@ Public Class RouteTests
         Assert.True(bus.Position = svc.Stop_(10, 5))
         Assert.Equal(6, s.NextStationIndex(bus))
         Assert.False(Entity.Exists(bus.Driver))
+    End Sub
+
+    <Fact>
+    Public Sub ABusOutOfViewFarFromItsPlaceBehindTheFirstBusIsDeleted()
+        Dim svc As New Service("TIMEBEFORESTART=1")
+        Dim s = svc.Script
+        svc.Host.PlacePlayer(New Vector3(-1500, -500, 30))
+        svc.DrivingBus(14, 12, 400)
+        ' Bus 2 of 2 belongs 11 stops behind the first bus, at stop 22; at stop 9 it is 9 stops ahead.
+        s.Line14Bus2 = World.CreateVehicle(VehicleHash.Bus, svc.Stop_(14, 9))
+        s.NextStationIndex(s.Line14Bus2) = 10
+        svc.Host.RunFrames(61)
+        Assert.False(Entity.Exists(s.Line14Bus2))
     End Sub
 End Class
