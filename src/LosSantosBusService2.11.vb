@@ -77,7 +77,7 @@ Partial Public Class LosSantosBusService2
                 If Not Bus.IsSeatFree(VehicleSeat.RightRear) And Bus.IsSeatFree(VehicleSeat.ExtraSeat1) Then
                     ClientsToEnter(0).Task.EnterVehicle(Bus, VehicleSeat.ExtraSeat1, 20000, 1)
                 End If
-                If Not Bus.IsSeatFree(VehicleSeat.ExtraSeat1) Then
+                If Not Bus.IsSeatFree(VehicleSeat.RightRear) And Not Bus.IsSeatFree(VehicleSeat.ExtraSeat1) Then
                     ClientsToEnter(0).Task.EnterVehicle(Bus, VehicleSeat.LeftRear, 20000, 1)
                 End If
                 ClientsToEnter(0).AlwaysKeepTask = True
@@ -343,7 +343,7 @@ Partial Public Class LosSantosBusService2
                         For Each passenger As Ped In Bus.Passengers
                             passenger.Delete()
                         Next
-                        Bus.GetPedOnSeat(VehicleSeat.Driver).Delete()
+                        If Not Bus.IsSeatFree(VehicleSeat.Driver) Then Bus.GetPedOnSeat(VehicleSeat.Driver).Delete()
                         Bus.Delete()
                     End If
                 ElseIf IsStopped(Bus) Then

@@ -757,10 +757,10 @@ Partial Public Class LosSantosBusService2
                         ' Positive means the bus is behind its expected station, negative means
                         ' ahead.
                         Timee = BStation04 - CurrentStationIndex(bus)
-                        ' A gap larger than half the route is folded: with terminal index 20, a
-                        ' gap of 14 becomes 10 - 14 = -4. Negative gaps are not folded.
+                        ' A gap larger than half the route is folded round the route: with terminal
+                        ' index 20, a gap of 14 becomes 14 - 20 = -6. Negative gaps are not folded.
                         If Timee > (TerminalStationIndex(Line(bus)) / 2) Then
-                            Timee = ((TerminalStationIndex(Line(bus)) / 2) - Timee)
+                            Timee = Timee - TerminalStationIndex(Line(bus))
                         End If
 
                         ' Example: with DefaultDifference 3, gaps of -3 to 3 are kept, 4 or -4
@@ -773,7 +773,7 @@ Partial Public Class LosSantosBusService2
                                 passenger.Delete()
 
                             Next
-                            bus.GetPedOnSeat(VehicleSeat.Driver).Delete()
+                            If Not bus.IsSeatFree(VehicleSeat.Driver) Then bus.GetPedOnSeat(VehicleSeat.Driver).Delete()
                             bus.Delete()
                         End If
                     End If
