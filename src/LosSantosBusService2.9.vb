@@ -21,7 +21,7 @@ Partial Public Class LosSantosBusService2
     Public Sub LoadSettings()
         Dim temp As String = ""
 
-        temp = Settings.GetValue("SETTINGS", "ENABLECUSTOMENTERKEY")
+        temp = Settings.GetValue("SETTINGS", "ENABLETOGGLEMODKEY")
         ' Any other value, such as "true" or "1", leaves EnableToggleModKey unchanged. There is no
         ' default here.
         If temp = "True" Then
@@ -31,7 +31,7 @@ Partial Public Class LosSantosBusService2
             EnableToggleModKey = False
         End If
 
-        temp = Settings.GetValue("SETTINGS", "CUSTOMENTERKEY")
+        temp = Settings.GetValue("SETTINGS", "TOGGLEMODKEY")
         ' Accepts the letters A-Z, F1-F12 and the digits 0-9. Digits map to the top-row keys
         ' D0-D9, not the numpad. Any other text, a blank entry included, falls through to Keys.L.
         Select Case temp
