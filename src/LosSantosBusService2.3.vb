@@ -50,9 +50,8 @@ Partial Public Class LosSantosBusService2
     ''' Returns a random station index from 0 to the route's terminal index, both ends included.
     ''' </summary>
     Public Function FreeNextSpawnStationIndex(ByVal Line As Integer) As Integer
-        ' A new Random on each call is seeded from the clock, so calls in quick succession can
-        ' return the same index.
-        Dim random As New Random
+        ' One Random serves every call, so calls in quick succession don't share a clock seed.
+        Static random As New Random
         ' Next excludes its upper bound, so the +1 lets the terminal be picked: terminal 12 gives
         ' 0 to 12.
         Return (random.Next(0, TerminalStationIndex(Line) + 1))
