@@ -6,8 +6,6 @@ Namespace GTA
         Bus = -713569950
         Airbus = 1283517198
         Bmx = 1131912276
-        Cruiser = 448402357
-        Scorcher = -186537451
     End Enum
 
     Public Enum PedHash
@@ -92,7 +90,7 @@ Namespace GTA
 
         Friend ReadOnly Property IsBicycle As Boolean
             Get
-                Return Hash = VehicleHash.Bmx OrElse Hash = VehicleHash.Cruiser OrElse Hash = VehicleHash.Scorcher
+                Return Hash = VehicleHash.Bmx
             End Get
         End Property
 
