@@ -104,95 +104,95 @@ Partial Public Class LosSantosBusService2
     Public Sub BusDisplayInBus()
         If Game.Player.Character.IsInVehicle Then
             If Game.Player.Character.LastVehicle.Model = "bus" Or Game.Player.Character.LastVehicle.Model = "airbus" Then
-                Dim br As Vehicle = Game.Player.Character.LastVehicle
-                Dim displayba As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
-                displayba.Draw()
-                If Line(br) > 1 And Line(br) < 300 Then
-                    Dim titul As New UIText(Line(br), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
-                    titul.Draw()
-                ElseIf Line(br) > 300 And Line(br) < 700 Then
-                    Dim titul As New UIText(Line(br), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
-                    titul.Draw()
+                Dim Bus As Vehicle = Game.Player.Character.LastVehicle
+                Dim Background As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
+                Background.Draw()
+                If Line(Bus) > 1 And Line(Bus) < 300 Then
+                    Dim LineNumberText As New UIText(Line(Bus), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
+                    LineNumberText.Draw()
+                ElseIf Line(Bus) > 300 And Line(Bus) < 700 Then
+                    Dim LineNumberText As New UIText(Line(Bus), New Point(DisplayX + 56, DisplayY + 23), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
+                    LineNumberText.Draw()
                 End If
-                Dim nterm As Integer
-                Dim tterm As Integer
-                nterm = NextStationIndex(br)
-                tterm = CurrentStationIndex(br)
+                Dim NextTerminal As Integer
+                Dim CurrentTerminal As Integer
+                NextTerminal = NextStationIndex(Bus)
+                CurrentTerminal = CurrentStationIndex(Bus)
                 ' These loops move forward to the next terminal, which is shown as the headline.
                 ' They never end unless the line has a terminal at or after the starting index.
-                While IsTerminal(nterm, Line(br)) = False
-                    nterm += 1
+                While IsTerminal(NextTerminal, Line(Bus)) = False
+                    NextTerminal += 1
                 End While
-                While IsTerminal(tterm, Line(br)) = False
-                    tterm += 1
+                While IsTerminal(CurrentTerminal, Line(Bus)) = False
+                    CurrentTerminal += 1
                 End While
                 ' When finaltask is set, the list is counted from the current station instead of
                 ' the next one.
-                If finaltask(br) = False Then
-                    Dim guisn As New UIText(StationName(NextStation(nterm, Line(br))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-                    guisn.Draw()
+                If finaltask(Bus) = False Then
+                    Dim TerminalText As New UIText(StationName(NextStation(NextTerminal, Line(Bus))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                    TerminalText.Draw()
                 Else
-                    Dim guisn As New UIText(StationName(NextStation(tterm, Line(br))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-                    guisn.Draw()
+                    Dim TerminalText As New UIText(StationName(NextStation(CurrentTerminal, Line(Bus))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                    TerminalText.Draw()
                 End If
-                Dim guins As New UIText("Next Stop", New Point(DisplayX + 56, DisplayY + 150), 0.25F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-                guins.Draw()
-                Dim sp As Boolean
-                sp = False
+                Dim NextStopLabel As New UIText("Next Stop", New Point(DisplayX + 56, DisplayY + 150), 0.25F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+                NextStopLabel.Draw()
+                Dim ListEnded As Boolean
+                ListEnded = False
                 ' Up to four stops are listed upward, 20 pixels apart, and the list stops at the
                 ' terminal. For example, if the next index is 5 and the terminal is 6, only rows 5
                 ' and 6 are drawn.
-                If finaltask(br) = False Then
-                    Dim snnb2 As New UIText(StationName(NextStation(NextStationIndex(br), Line(br))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                    snnb2.Draw()
-                    If NextStationIndex(br) = nterm Then
-                        sp = True
+                If finaltask(Bus) = False Then
+                    Dim StopRow1 As New UIText(StationName(NextStation(NextStationIndex(Bus), Line(Bus))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                    StopRow1.Draw()
+                    If NextStationIndex(Bus) = NextTerminal Then
+                        ListEnded = True
                     End If
-                    If sp = False Then
-                        Dim snnb21 As New UIText(StationName(NextStation(NextStationIndex(br) + 1, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb21.Draw()
-                        If NextStationIndex(br) + 1 = nterm Then
-                            sp = True
+                    If ListEnded = False Then
+                        Dim StopRow2 As New UIText(StationName(NextStation(NextStationIndex(Bus) + 1, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow2.Draw()
+                        If NextStationIndex(Bus) + 1 = NextTerminal Then
+                            ListEnded = True
                         End If
                     End If
-                    If sp = False Then
-                        Dim snnb22 As New UIText(StationName(NextStation(NextStationIndex(br) + 2, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb22.Draw()
-                        If NextStationIndex(br) + 2 = nterm Then
-                            sp = True
+                    If ListEnded = False Then
+                        Dim StopRow3 As New UIText(StationName(NextStation(NextStationIndex(Bus) + 2, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow3.Draw()
+                        If NextStationIndex(Bus) + 2 = NextTerminal Then
+                            ListEnded = True
                         End If
                     End If
-                    If sp = False Then
-                        Dim snnb23 As New UIText(StationName(NextStation(NextStationIndex(br) + 3, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb23.Draw()
+                    If ListEnded = False Then
+                        Dim StopRow4 As New UIText(StationName(NextStation(NextStationIndex(Bus) + 3, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow4.Draw()
                     End If
                 Else
                     ' The current stop blinks, switching about every 30 ticks. CInt rounds halves
                     ' to even, so the periods vary by a tick.
                     If CInt(Timer / 30) Mod 2 = 0 Then
-                        Dim snnb2 As New UIText(StationName(NextStation(CurrentStationIndex(br), Line(br))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb2.Draw()
+                        Dim StopRow1 As New UIText(StationName(NextStation(CurrentStationIndex(Bus), Line(Bus))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow1.Draw()
                     End If
-                    If CurrentStationIndex(br) = tterm Then
-                        sp = True
+                    If CurrentStationIndex(Bus) = CurrentTerminal Then
+                        ListEnded = True
                     End If
-                    If sp = False Then
-                        Dim snnb21 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 1, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb21.Draw()
-                        If CurrentStationIndex(br) + 1 = tterm Then
-                            sp = True
+                    If ListEnded = False Then
+                        Dim StopRow2 As New UIText(StationName(NextStation(CurrentStationIndex(Bus) + 1, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 20), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow2.Draw()
+                        If CurrentStationIndex(Bus) + 1 = CurrentTerminal Then
+                            ListEnded = True
                         End If
                     End If
-                    If sp = False Then
-                        Dim snnb22 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 2, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb22.Draw()
-                        If CurrentStationIndex(br) + 2 = tterm Then
-                            sp = True
+                    If ListEnded = False Then
+                        Dim StopRow3 As New UIText(StationName(NextStation(CurrentStationIndex(Bus) + 2, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 40), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow3.Draw()
+                        If CurrentStationIndex(Bus) + 2 = CurrentTerminal Then
+                            ListEnded = True
                         End If
                     End If
-                    If sp = False Then
-                        Dim snnb23 As New UIText(StationName(NextStation(CurrentStationIndex(br) + 3, Line(br))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
-                        snnb23.Draw()
+                    If ListEnded = False Then
+                        Dim StopRow4 As New UIText(StationName(NextStation(CurrentStationIndex(Bus) + 3, Line(Bus))), New Point(DisplayX + 112, DisplayY + 140 - 60), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
+                        StopRow4.Draw()
                     End If
                 End If
             End If
@@ -293,14 +293,14 @@ Partial Public Class LosSantosBusService2
             ' Timer is wound back only when no bus has a nonzero TimerSet. The new value stays
             ' above 30 * FeatureBegin, so the start delay does not run again.
             If Timer > 9999999 Then
-                Dim snb As Boolean
-                snb = False
+                Dim AnyBusTimed As Boolean
+                AnyBusTimed = False
                 For Each bus As Vehicle In WorkingBuses
                     If TimerSet(bus) <> 0 Then
-                        snb = True
+                        AnyBusTimed = True
                     End If
                 Next
-                If snb = False Then
+                If AnyBusTimed = False Then
                     Timer = ((FeatureBegin * 30) + 18001)
                 End If
             End If
@@ -310,18 +310,18 @@ Partial Public Class LosSantosBusService2
     ''' When the script is aborted, it removes its own buses and then every bus or airbus in the
     ''' world, together with their drivers and passengers. Setting deleted stops further spawning.
     ''' </summary>
-    Public Sub ScriptException(sender As Object, e As EventArgs) Handles Me.Aborted
+    Public Sub ScriptAborted(sender As Object, e As EventArgs) Handles Me.Aborted
         For Each bus As Vehicle In WorkingBuses
-            For Each snfa As Ped In bus.Passengers
-                snfa.Delete()
+            For Each Passenger As Ped In bus.Passengers
+                Passenger.Delete()
             Next
             bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
             bus.Delete()
         Next
         For Each bus As Vehicle In World.GetAllVehicles
             If bus.Model = "bus" Or bus.Model = "airbus" Then
-                For Each snfa As Ped In bus.Passengers
-                    snfa.Delete()
+                For Each Passenger As Ped In bus.Passengers
+                    Passenger.Delete()
                 Next
                 bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
                 bus.Delete()
@@ -347,8 +347,8 @@ Partial Public Class LosSantosBusService2
                 ' Disabling with F10 removes only the buses in WorkingBuses, not every bus in the
                 ' world.
                 For Each bus As Vehicle In WorkingBuses
-                    For Each snfa As Ped In bus.Passengers
-                        snfa.Delete()
+                    For Each Passenger As Ped In bus.Passengers
+                        Passenger.Delete()
                     Next
                     bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
                     bus.Delete()
@@ -457,36 +457,36 @@ Partial Public Class LosSantosBusService2
         If ChoosenBus > NumberOfLinesInStation Then
             ChoosenBus = 1
         End If
-        Dim ln As Integer = Lines(ChoosenBus - 1)
+        Dim ShownLine As Integer = Lines(ChoosenBus - 1)
         Dim StationIndex As Integer = Indexes(ChoosenBus - 1)
-        Dim tterm As Integer = StationIndex
-        While IsTerminal(tterm, ln) = False
-            tterm += 1
+        Dim Terminal As Integer = StationIndex
+        While IsTerminal(Terminal, ShownLine) = False
+            Terminal += 1
         End While
         ' Stops from each bus of the line to this stop along the route; the nearest bus counts.
         Dim StopsAway As Integer = -1
         For Each bus As Vehicle In WorkingBuses
-            If Line(bus) = ln Then
-                Dim away As Integer = (StationIndex - CurrentStationIndex(bus) + TerminalStationIndex(ln) + 1) Mod (TerminalStationIndex(ln) + 1)
+            If Line(bus) = ShownLine Then
+                Dim away As Integer = (StationIndex - CurrentStationIndex(bus) + TerminalStationIndex(ShownLine) + 1) Mod (TerminalStationIndex(ShownLine) + 1)
                 If StopsAway = -1 Or away < StopsAway Then
                     StopsAway = away
                 End If
             End If
         Next
-        Dim displayba As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
-        displayba.Draw()
-        Dim guisn As New UIText(StationName(Station), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-        guisn.Draw()
-        If ln > 1 And ln < 300 Then
-            Dim titul As New UIText(ln, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
-            titul.Draw()
-        ElseIf ln > 300 And ln < 700 Then
-            Dim titul As New UIText(ln, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
-            titul.Draw()
+        Dim Background As New UIRectangle(New Point(DisplayX, DisplayY), New Size(400, 170), Color.FromArgb(150, 0, 0, 0))
+        Background.Draw()
+        Dim StationText As New UIText(StationName(Station), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        StationText.Draw()
+        If ShownLine > 1 And ShownLine < 300 Then
+            Dim LineNumberText As New UIText(ShownLine, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 255, 94, 44), GTA.Font.ChaletLondon, True)
+            LineNumberText.Draw()
+        ElseIf ShownLine > 300 And ShownLine < 700 Then
+            Dim LineNumberText As New UIText(ShownLine, New Point(DisplayX + 56, DisplayY + 83), 1.0F, Color.FromArgb(255, 36, 214, 214), GTA.Font.ChaletLondon, True)
+            LineNumberText.Draw()
         End If
-        Dim guiterm As New UIText(StationName(NextStation(tterm, ln)), New Point(DisplayX + 256, DisplayY + 85), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-        guiterm.Draw()
-        Dim guiaway As New UIText(StopsAway & " stops away", New Point(DisplayX + 256, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
-        guiaway.Draw()
+        Dim TerminalText As New UIText(StationName(NextStation(Terminal, ShownLine)), New Point(DisplayX + 256, DisplayY + 85), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        TerminalText.Draw()
+        Dim StopsAwayText As New UIText(StopsAway & " stops away", New Point(DisplayX + 256, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
+        StopsAwayText.Draw()
     End Sub
 End Class
