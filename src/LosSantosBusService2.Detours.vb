@@ -14,11 +14,12 @@ Partial Public Class LosSantosBusService2
         ' heading 0 gives X +0 and Y -13. Heading 90 gives X +13 and Y about -0.
         Dim StationAngleX As Single = Convert.ToSingle(System.Math.Sin(StationHeading(NextStation(NextStationIndex(Bus), Line(Bus))) * System.Math.PI / 180)) * 13
         Dim StationAngleY As Single = Convert.ToSingle(System.Math.Cos(StationHeading(NextStation(NextStationIndex(Bus), Line(Bus))) * System.Math.PI / 180)) * 13
-        ' StZero is the stop point moved by that 13-unit offset, kept at the stop's own Z. Most
-        ' chains end on StZero. The branches that end on NextStation(...) drive to the exact stop
-        ' point instead. StZero is built on every call, before any line check, so the NextStation
-        ' and StationHeading lookups for the current index run even when no branch below matches.
-        Dim StZero As New GTA.Math.Vector3(NextStation(NextStationIndex(Bus), Line(Bus)).X + StationAngleX, NextStation(NextStationIndex(Bus), Line(Bus)).Y - StationAngleY, NextStation(NextStationIndex(Bus), Line(Bus)).Z)
+        ' StationApproach is the stop point moved by that 13-unit offset, kept at the stop's own
+        ' Z. Most chains end on StationApproach. The branches that end on NextStation(...) drive to
+        ' the exact stop point instead. StationApproach is built on every call, before any line
+        ' check, so the NextStation and StationHeading lookups for the current index run even when
+        ' no branch below matches.
+        Dim StationApproach As New GTA.Math.Vector3(NextStation(NextStationIndex(Bus), Line(Bus)).X + StationAngleX, NextStation(NextStationIndex(Bus), Line(Bus)).Y - StationAngleY, NextStation(NextStationIndex(Bus), Line(Bus)).Z)
 
 
         ' Each line has its own block. The line values are distinct, so at most one block runs per
@@ -50,17 +51,17 @@ Partial Public Class LosSantosBusService2
                     Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, fix3, RadiusForFix, Speed, DrivingStyleForFix)
                     LastTaskedFixIndex(Bus) = 3
                 End If
-                ' Last leg: sends the bus to StZero with the plain Radius, Speed and DrivingStyle,
-                ' and sets IsTasked. LastTaskedFixIndex stays at 3.
+                ' Last leg: sends the bus to StationApproach with the plain Radius, Speed and
+                ' DrivingStyle, and sets IsTasked. LastTaskedFixIndex stays at 3.
                 If (Bus.Position.DistanceTo(fix3) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyle)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyle)
                     IsTasked(Bus) = True
                 End If
             End If
             ' A single leg with no waypoint and no index check. Each call that reaches here issues
             ' the DriveTo again, with speed 12 and style 447, and sets IsTasked.
             If NextStationIndex(Bus) = 7 Then
-                Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, 12, 447)
+                Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, 12, 447)
                 IsTasked(Bus) = True
             End If
             ' All three legs of this chain use style 262571 instead of DrivingStyleForFix. The leg
@@ -75,7 +76,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix5) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, 262571)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, 262571)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -113,7 +114,7 @@ Partial Public Class LosSantosBusService2
                 If (Bus.Position.DistanceTo(fix11) <= 13.0F And LastTaskedFixIndex(Bus) = 7) Then
                     ' Like stop 3 on this line, this chain finishes with DrivingStyle, not
                     ' DrivingStyleForFix. The index is left at 7.
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyle)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyle)
                     IsTasked(Bus) = True
                 End If
 
@@ -130,7 +131,7 @@ Partial Public Class LosSantosBusService2
                 End If
                 If (Bus.Position.DistanceTo(fix13) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
                     ' The last leg uses speed 10 instead of Speed.
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, 10, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, 10, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -146,8 +147,8 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix15) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    ' The last leg to StZero runs at speed 4.
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, 4, DrivingStyleForFix)
+                    ' The last leg to StationApproach runs at speed 4.
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, 4, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -164,7 +165,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix19) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -176,7 +177,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix16) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, 262571)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, 262571)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -191,7 +192,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix49) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -211,7 +212,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 3
                 End If
                 If (Bus.Position.DistanceTo(fix21) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -230,7 +231,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix23) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -271,7 +272,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 4
                 End If
                 If (Bus.Position.DistanceTo(fix28) <= 13.0F And LastTaskedFixIndex(Bus) = 4) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -286,7 +287,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix49) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -310,7 +311,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 4
                 End If
                 If (Bus.Position.DistanceTo(fix28) <= 13.0F And LastTaskedFixIndex(Bus) = 4) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -325,7 +326,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix49) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -353,7 +354,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix25) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -375,7 +376,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix34) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -405,7 +406,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 4
                 End If
                 If (Bus.Position.DistanceTo(fix48) <= 13.0F And LastTaskedFixIndex(Bus) = 4) Then
-                    ' This chain ends on the exact stop point, not StZero.
+                    ' This chain ends on the exact stop point, not StationApproach.
                     Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, NextStation(NextStationIndex(Bus), Line(Bus)), Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
@@ -416,7 +417,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix51) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -434,7 +435,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix30) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -457,7 +458,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 4
                 End If
                 If (Bus.Position.DistanceTo(fix37) <= 13.0F And LastTaskedFixIndex(Bus) = 4) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -487,7 +488,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix25) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -508,7 +509,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix34) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -535,7 +536,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 4
                 End If
                 If (Bus.Position.DistanceTo(fix33) <= 13.0F And LastTaskedFixIndex(Bus) = 4) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -547,7 +548,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix51) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -566,7 +567,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix41) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -581,12 +582,12 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix53) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
             End If
-            ' After fix42 and fix43, the bus is sent to the exact stop point, not StZero.
+            ' After fix42 and fix43, the bus is sent to the exact stop point, not StationApproach.
             If NextStationIndex(Bus) = 0 Then
                 If LastTaskedFixIndex(Bus) = 0 Then
                     Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, fix42, RadiusForFix, Speed, DrivingStyleForFix)
@@ -615,7 +616,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix34) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -634,7 +635,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix55) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -658,12 +659,12 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix36) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
             End If
-            ' The legs run fix57, fix58, fix59, then StZero.
+            ' The legs run fix57, fix58, fix59, then StationApproach.
             If NextStationIndex(Bus) = 0 Then
                 If LastTaskedFixIndex(Bus) = 0 Then
                     Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, fix57, RadiusForFix, Speed, DrivingStyleForFix)
@@ -678,7 +679,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 3
                 End If
                 If (Bus.Position.DistanceTo(fix59) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -689,7 +690,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix56) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -713,7 +714,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 3
                 End If
                 If (Bus.Position.DistanceTo(fix61) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -726,7 +727,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix63) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -738,7 +739,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix64) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -785,7 +786,7 @@ Partial Public Class LosSantosBusService2
                 End If
                 If (Bus.Position.DistanceTo(fix72) <= 13.0F And LastTaskedFixIndex(Bus) = 8) Then
                     ' The index is left at 8, and the bus is sent to the exact stop point rather
-                    ' than StZero.
+                    ' than StationApproach.
                     Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, NextStation(NextStationIndex(Bus), Line(Bus)), Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
@@ -810,7 +811,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix64) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -834,7 +835,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix30) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -858,7 +859,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix74) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -878,7 +879,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 3
                 End If
                 If (Bus.Position.DistanceTo(fix21) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -895,7 +896,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix74) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -914,7 +915,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix74) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -930,7 +931,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix79) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -949,7 +950,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix74) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -961,7 +962,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix80) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -972,7 +973,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix64) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -984,7 +985,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix81) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1002,7 +1003,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix45) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1018,7 +1019,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix79) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If
@@ -1029,7 +1030,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix84) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1051,7 +1052,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 3
                 End If
                 If (Bus.Position.DistanceTo(fix77) <= 13.0F And LastTaskedFixIndex(Bus) = 3) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1066,7 +1067,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 2
                 End If
                 If (Bus.Position.DistanceTo(fix28) <= 13.0F And LastTaskedFixIndex(Bus) = 2) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1078,7 +1079,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix82) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1090,7 +1091,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix85) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
 
@@ -1102,7 +1103,7 @@ Partial Public Class LosSantosBusService2
                     LastTaskedFixIndex(Bus) = 1
                 End If
                 If (Bus.Position.DistanceTo(fix83) <= 13.0F And LastTaskedFixIndex(Bus) = 1) Then
-                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StZero, Radius, Speed, DrivingStyleForFix)
+                    Bus.GetPedOnSeat(VehicleSeat.Driver).Task.DriveTo(Bus, StationApproach, Radius, Speed, DrivingStyleForFix)
                     IsTasked(Bus) = True
                 End If
             End If

@@ -739,33 +739,33 @@ Partial Public Class LosSantosBusService2
             If Entity.Exists(bus) Then
                 If Not bus Is FirstBus(Line(bus)) And Not IsInRange(bus.Position) Then
                     If Not IsTerminal(CurrentStationIndex(bus), Line(bus)) Then
-                        Dim Timee As Integer
-                        Dim BStation04 As Integer
+                        Dim Gap As Integer
+                        Dim ExpectedStationIndex As Integer
                         ' Expected station for this bus is the first bus's last station plus
                         ' (Number - 1) equal spacings. Example: terminal index 20, 4 buses per
                         ' line, first bus heading to station 3, bus number 3: 2 + 2 * 5 = 12. `/`
                         ' is floating-point and the sum is rounded when stored as Integer. A
                         ' MaxBusNumber of zero makes the sum infinite and the assignment throws.
-                        BStation04 = (NextStationIndex(FirstBus(Line(bus))) - 1 + ((Number(bus) - 1) * (TerminalStationIndex(Line(bus)) / MaxBusNumber(Line(bus)))))
+                        ExpectedStationIndex = (NextStationIndex(FirstBus(Line(bus))) - 1 + ((Number(bus) - 1) * (TerminalStationIndex(Line(bus)) / MaxBusNumber(Line(bus)))))
 
                         ' Wraps once past the terminal. Example: first bus heading to 18, bus
                         ' number 4: 17 + 15 = 32 becomes 12. A sum beyond twice the terminal index
                         ' stays above it.
-                        If BStation04 > TerminalStationIndex(Line(bus)) Then
-                            BStation04 = BStation04 - TerminalStationIndex(Line(bus))
+                        If ExpectedStationIndex > TerminalStationIndex(Line(bus)) Then
+                            ExpectedStationIndex = ExpectedStationIndex - TerminalStationIndex(Line(bus))
                         End If
                         ' Positive means the bus is behind its expected station, negative means
                         ' ahead.
-                        Timee = BStation04 - CurrentStationIndex(bus)
+                        Gap = ExpectedStationIndex - CurrentStationIndex(bus)
                         ' A gap larger than half the route is folded round the route: with terminal
                         ' index 20, a gap of 14 becomes 14 - 20 = -6. Negative gaps are not folded.
-                        If Timee > (TerminalStationIndex(Line(bus)) / 2) Then
-                            Timee = Timee - TerminalStationIndex(Line(bus))
+                        If Gap > (TerminalStationIndex(Line(bus)) / 2) Then
+                            Gap = Gap - TerminalStationIndex(Line(bus))
                         End If
 
                         ' Example: with DefaultDifference 3, gaps of -3 to 3 are kept, 4 or -4
                         ' delete the bus.
-                        If Timee > DefaultDifference Or Timee < -DefaultDifference Then
+                        If Gap > DefaultDifference Or Gap < -DefaultDifference Then
 
 
                             ' Occupants are deleted with the bus so none are left in the world.
@@ -791,11 +791,11 @@ Partial Public Class LosSantosBusService2
     ''' are left alone.
     ''' </summary>
     Public Sub DeleteUnusedBuses()
-        Dim templist() As Vehicle
+        Dim NearbyVehicles() As Vehicle
         ' Only vehicles within VisionDistance of the player are checked. Stray buses farther away
         ' stay until the player gets closer.
-        templist = GTA.World.GetNearbyVehicles(GTA.Game.Player.Character.Position, VisionDistance)
-        For Each bus As Vehicle In templist
+        NearbyVehicles = GTA.World.GetNearbyVehicles(GTA.Game.Player.Character.Position, VisionDistance)
+        For Each bus As Vehicle In NearbyVehicles
             If (bus.Model = "bus" Or bus.Model = "airbus") And Not bus.IsSeatFree(VehicleSeat.Driver) Then
                 If bus.GetPedOnSeat(VehicleSeat.Driver) <> Game.Player.Character Then
                     Dim isStray As Boolean
@@ -858,7 +858,7 @@ Partial Public Class LosSantosBusService2
                         End If
                     End If
                     Dim Station As Vector3 = NextStation(StationIndex, Line(NewBus))
-                    If Not IsLineInZone(Line(NewBus)) Or Not ShouldWork(NewBus) Or IsInRange(Station) Or Station.DistanceTo(Game.Player.Character.Position) > RadiuszoneRadius(Game.Player.Character) Then
+                    If Not IsLineInZone(Line(NewBus)) Or Not ShouldWork(NewBus) Or IsInRange(Station) Or Station.DistanceTo(Game.Player.Character.Position) > ZoneRadius(Game.Player.Character) Then
                         NewBus.Delete()
                     Else
                         NewBus.Position = Station

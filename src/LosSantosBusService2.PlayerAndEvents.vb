@@ -126,9 +126,9 @@ Partial Public Class LosSantosBusService2
                 While IsTerminal(CurrentTerminal, Line(Bus)) = False
                     CurrentTerminal += 1
                 End While
-                ' When finaltask is set, the list is counted from the current station instead of
-                ' the next one.
-                If finaltask(Bus) = False Then
+                ' While the bus stands at its stop, the list is counted from the current station
+                ' instead of the next one.
+                If IsStandingAtStop(Bus) = False Then
                     Dim TerminalText As New UIText(StationName(NextStation(NextTerminal, Line(Bus))), New Point(DisplayX + 256, DisplayY + 25), 0.72F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, True)
                     TerminalText.Draw()
                 Else
@@ -142,7 +142,7 @@ Partial Public Class LosSantosBusService2
                 ' Up to four stops are listed upward, 20 pixels apart, and the list stops at the
                 ' terminal. For example, if the next index is 5 and the terminal is 6, only rows 5
                 ' and 6 are drawn.
-                If finaltask(Bus) = False Then
+                If IsStandingAtStop(Bus) = False Then
                     Dim StopRow1 As New UIText(StationName(NextStation(NextStationIndex(Bus), Line(Bus))), New Point(DisplayX + 112, DisplayY + 140), 0.5F, Color.FromArgb(255, 255, 255, 255), GTA.Font.Monospace, False)
                     StopRow1.Draw()
                     If NextStationIndex(Bus) = NextTerminal Then
@@ -250,7 +250,7 @@ Partial Public Class LosSantosBusService2
                     FixDriverDespawn()
                 End If
                 If Timer Mod RefreshTime = 0 Then
-                    If DeleteUnusedBuses2 = True Then
+                    If DeleteUnusedBusesEnabled = True Then
                         DeleteUnusedBuses()
                     End If
                 End If

@@ -289,9 +289,9 @@ Partial Public Class LosSantosBusService2
                 Dim counter As Integer = 0
                 ' Next(0, 11) gives 0 to 10, one value per interior seat. A result of 0 leaves the
                 ' bus empty.
-                Dim temp As Integer = rnd.Next(0, 11)
+                Dim RiderCount As Integer = rnd.Next(0, 11)
                 For Each Seat As VehicleSeat In SeatList
-                    If counter < temp Then
+                    If counter < RiderCount Then
                         Bus.CreateRandomPedOnSeat(Seat)
                         StopPedFlee(Bus.GetPedOnSeat(Seat))
                         counter = counter + 1
@@ -412,7 +412,7 @@ Partial Public Class LosSantosBusService2
     ''' <summary>
     ''' True while the bus stands at its current stop, the one CurrentStationIndex names.
     ''' </summary>
-    Public Function finaltask(ByVal Bus As Vehicle) As Boolean
+    Public Function IsStandingAtStop(ByVal Bus As Vehicle) As Boolean
         Return IsStopped(Bus) And Bus.Position.DistanceTo(NextStation(CurrentStationIndex(Bus), Line(Bus))) <= 13.0F
     End Function
 End Class

@@ -149,10 +149,10 @@ Partial Public Class LosSantosBusService2
 
         temp = Settings.GetValue("SETTINGS", "DELETEUNUSEDBUSES")
         If temp = "True" Then
-            DeleteUnusedBuses2 = True
+            DeleteUnusedBusesEnabled = True
         End If
         If temp = "False" Then
-            DeleteUnusedBuses2 = False
+            DeleteUnusedBusesEnabled = False
         End If
 
         temp = Settings.GetValue("SETTINGS", "ENABLECUSTOMENTERKEY")

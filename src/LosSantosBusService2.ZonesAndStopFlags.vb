@@ -14,52 +14,52 @@ Partial Public Class LosSantosBusService2
     ''' </summary>
     Function PedZone(ped As Ped) As Short
         ' Both start at 0 and are always overwritten by one branch of each If chain below.
-        Dim z1, z2 As Short
+        Dim XBand, YBand As Short
         ' X bands are open at the low end and closed at the high end. X equal to ZoneX1 falls in
         ' band 1, not band 2, and X equal to ZoneX0 falls in no band. The first matching branch
         ' wins, so the bands only tile the axis without overlap or gaps when ZoneX0 to ZoneX4
         ' ascend.
         If ped.Position.X > ZoneX0 And ped.Position.X <= ZoneX1 Then
-            z1 = 1
+            XBand = 1
         ElseIf ped.Position.X > ZoneX1 And ped.Position.X <= ZoneX2 Then
-            z1 = 2
+            XBand = 2
         ElseIf ped.Position.X > ZoneX2 And ped.Position.X <= ZoneX3 Then
-            z1 = 3
+            XBand = 3
         ElseIf ped.Position.X > ZoneX3 And ped.Position.X <= ZoneX4 Then
-            z1 = 4
+            XBand = 4
         Else
-            z1 = 0
+            XBand = 0
         End If
         ' Y bands run the other way from X. Each band is closed at the lower bound and open at the
         ' upper bound, and band 1 is the highest one. Y equal to ZoneY0 falls in no band, while Y
         ' equal to ZoneY1 stays in band 1. The bands only tile the axis when ZoneY0 to ZoneY4
         ' descend.
         If ped.Position.Y < ZoneY0 And ped.Position.Y >= ZoneY1 Then
-            z2 = 1
+            YBand = 1
         ElseIf ped.Position.Y < ZoneY1 And ped.Position.Y >= ZoneY2 Then
-            z2 = 2
+            YBand = 2
         ElseIf ped.Position.Y < ZoneY2 And ped.Position.Y >= ZoneY3 Then
-            z2 = 3
+            YBand = 3
         ElseIf ped.Position.Y < ZoneY3 And ped.Position.Y >= ZoneY4 Then
-            z2 = 4
+            YBand = 4
         Else
-            z2 = 0
+            YBand = 0
         End If
         ' A ped inside one axis range but outside the other still counts as outside the grid. Zone
         ' 0 never means a partial match.
-        If z1 = 0 Or z2 = 0 Then
+        If XBand = 0 Or YBand = 0 Then
             Return 0
         Else
             ' Example: X band 3 and Y band 1 give 3 * 10 + 1 = 31. Band values never exceed 4, so
             ' the result fits easily in a Short.
-            Return CShort(z1 * 10 + z2)
+            Return CShort(XBand * 10 + YBand)
         End If
     End Function
     ''' <summary>
     ''' Looks up a per-zone search radius. Only eight zones have their own value. Every other code,
     ''' including 0 for outside the grid, falls through to 99999.
     ''' </summary>
-    Function RadiuszoneRadius(ped As Ped) As Single
+    Function ZoneRadius(ped As Ped) As Single
         ' Each test calls PedZone again and reads the position again. A zone code found here
         ' therefore comes from one fresh lookup per comparison, not from a cached value.
         If PedZone(ped) = 31 Then Return 865

@@ -420,7 +420,7 @@ Partial Public Class LosSantosBusService2
     ''' </summary>
     Dim EnterRadius As Integer = 12
     Dim WorkTimes As Boolean = False
-    Dim DeleteUnusedBuses2 As Boolean = True
+    Dim DeleteUnusedBusesEnabled As Boolean = True
     ''' <summary>
     ''' Each custom key has an Enable flag beside it, and each flag starts False. SkipWaitingKey has
     ''' no such flag. Keys is the System.Windows.Forms enumeration, so any member of it is a valid

@@ -20,7 +20,7 @@ Public Class DisplayTests
         svc.SetPremium()
         svc.Host.RunFrame()
         Assert.Equal({"[panel 13,13 400x170]", "10", "Portola Dr", "Next Stop", "Alta", "Oeuvre Galaxy", "Vinewood Plaza", "Spanish Ave"}, svc.Host.Drawn)
-        svc.RunUntil(Function() svc.Script.finaltask(bus), 900)
+        svc.RunUntil(Function() svc.Script.IsStandingAtStop(bus), 900)
         Dim shown As New List(Of Boolean)
         For i As Integer = 1 To 90
             svc.Host.RunFrame()

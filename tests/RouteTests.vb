@@ -11,7 +11,7 @@ Public Class RouteTests
         Assert.True(bus.Position.DistanceTo(svc.Stop_(115, 5)) <= 13)
         svc.Host.RunFrames(31)
         Assert.True(bus.IsDoorOpen(VehicleDoor.FrontLeftDoor) And bus.RightIndicatorLightOn)
-        Assert.True(s.finaltask(bus))
+        Assert.True(s.IsStandingAtStop(bus))
         Dim waited As Integer = svc.RunUntil(Function() Not s.IsStopped(bus), 900)
         Assert.InRange(waited, 4 * 30 - 60, 4 * 30 + 30)
         Assert.False(bus.RightIndicatorLightOn)

@@ -6,7 +6,7 @@ Public Class SpawnTests
             Assert.True(s.IsLineInZone(s.Line(bus)), "line " & s.Line(bus))
             Assert.True(s.NextStation(s.CurrentStationIndex(bus), s.Line(bus)) = bus.Position)
             Assert.True(bus.Position.DistanceTo(svc.Player.Position) > 250)
-            Assert.True(bus.Position.DistanceTo(svc.Player.Position) <= s.RadiuszoneRadius(svc.Player))
+            Assert.True(bus.Position.DistanceTo(svc.Player.Position) <= s.ZoneRadius(svc.Player))
             Assert.Equal(s.LiveryNumber(bus), bus.Livery)
         Next
     End Sub
