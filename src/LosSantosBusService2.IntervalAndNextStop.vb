@@ -17,63 +17,63 @@ Partial Public Class LosSantosBusService2
     ''' </summary>
     Property Interval(ByVal Bus As Vehicle) As Integer
         Get
-            If Bus = Line10Bus1 Then Return il10n1
-            If Bus = Line10Bus2 Then Return il10n2
-            If Bus = Line2Bus1 Then Return il2n1
-            If Bus = Line2Bus2 Then Return il2n2
-            If Bus = Line2Bus3 Then Return il2n3
-            If Bus = Line4Bus1 Then Return il4n1
-            If Bus = Line4Bus2 Then Return il4n2
-            If Bus = Line4Bus3 Then Return il4n3
-            If Bus = Line14Bus1 Then Return il14n1
-            If Bus = Line14Bus2 Then Return il14n2
-            If Bus = Line16Bus1 Then Return il16n1
-            If Bus = Line16Bus2 Then Return il16n2
-            If Bus = Line20Bus1 Then Return il20n1
-            If Bus = Line20Bus2 Then Return il20n2
-            If Bus = Line20Bus3 Then Return il20n3
-            If Bus = Line20Bus4 Then Return il20n4
-            If Bus = Line20Bus5 Then Return il20n5
-            If Bus = Line20Bus6 Then Return il20n6
-            If Bus = Line21Bus1 Then Return il21n1
-            If Bus = Line30Bus1 Then Return il30n1
-            If Bus = Line30Bus2 Then Return il30n2
-            If Bus = Line30Bus3 Then Return il30n3
-            If Bus = Line30Bus4 Then Return il30n4
-            If Bus = Line33Bus1 Then Return il33n1
-            If Bus = Line33Bus2 Then Return il33n2
-            If Bus = Line33Bus3 Then Return il33n3
-            If Bus = Line33Bus4 Then Return il33n4
-            If Bus = Line33Bus5 Then Return il33n5
-            If Bus = Line45Bus1 Then Return il45n1
-            If Bus = Line45Bus2 Then Return il45n2
-            If Bus = Line45Bus3 Then Return il45n3
-            If Bus = Line45Bus4 Then Return il45n4
-            If Bus = Line60Bus1 Then Return il60n1
-            If Bus = Line60Bus2 Then Return il60n2
-            If Bus = Line60Bus3 Then Return il60n3
-            If Bus = Line115Bus1 Then Return il115n1
-            If Bus = Line115Bus2 Then Return il115n2
-            If Bus = Line204Bus1 Then Return il204n1
-            If Bus = Line204Bus2 Then Return il204n2
-            If Bus = Line204Bus3 Then Return il204n3
-            If Bus = Line204Bus4 Then Return il204n4
-            If Bus = Line217Bus1 Then Return il217n1
-            If Bus = Line217Bus2 Then Return il217n2
-            If Bus = Line220Bus1 Then Return il220n1
-            If Bus = Line220Bus2 Then Return il220n2
-            If Bus = Line233Bus1 Then Return il233n1
-            If Bus = Line233Bus2 Then Return il233n2
-            If Bus = Line233Bus3 Then Return il233n3
-            If Bus = Line240Bus1 Then Return il240n1
-            If Bus = Line250Bus1 Then Return il250n1
-            If Bus = Line250Bus2 Then Return il250n2
-            If Bus = Line430Bus1 Then Return il430n1
-            If Bus = Line432Bus1 Then Return il432n1
-            If Bus = Line434Bus1 Then Return il434n1
-            If Bus = Line436Bus1 Then Return il436n1
-            If Bus = Line534Bus1 Then Return il534n1
-            If Bus = Line576Bus1 Then Return il576n1
+            If Bus = Line10Bus1 Then Return Intervall10n1
+            If Bus = Line10Bus2 Then Return Intervall10n2
+            If Bus = Line2Bus1 Then Return Intervall2n1
+            If Bus = Line2Bus2 Then Return Intervall2n2
+            If Bus = Line2Bus3 Then Return Intervall2n3
+            If Bus = Line4Bus1 Then Return Intervall4n1
+            If Bus = Line4Bus2 Then Return Intervall4n2
+            If Bus = Line4Bus3 Then Return Intervall4n3
+            If Bus = Line14Bus1 Then Return Intervall14n1
+            If Bus = Line14Bus2 Then Return Intervall14n2
+            If Bus = Line16Bus1 Then Return Intervall16n1
+            If Bus = Line16Bus2 Then Return Intervall16n2
+            If Bus = Line20Bus1 Then Return Intervall20n1
+            If Bus = Line20Bus2 Then Return Intervall20n2
+            If Bus = Line20Bus3 Then Return Intervall20n3
+            If Bus = Line20Bus4 Then Return Intervall20n4
+            If Bus = Line20Bus5 Then Return Intervall20n5
+            If Bus = Line20Bus6 Then Return Intervall20n6
+            If Bus = Line21Bus1 Then Return Intervall21n1
+            If Bus = Line30Bus1 Then Return Intervall30n1
+            If Bus = Line30Bus2 Then Return Intervall30n2
+            If Bus = Line30Bus3 Then Return Intervall30n3
+            If Bus = Line30Bus4 Then Return Intervall30n4
+            If Bus = Line33Bus1 Then Return Intervall33n1
+            If Bus = Line33Bus2 Then Return Intervall33n2
+            If Bus = Line33Bus3 Then Return Intervall33n3
+            If Bus = Line33Bus4 Then Return Intervall33n4
+            If Bus = Line33Bus5 Then Return Intervall33n5
+            If Bus = Line45Bus1 Then Return Intervall45n1
+            If Bus = Line45Bus2 Then Return Intervall45n2
+            If Bus = Line45Bus3 Then Return Intervall45n3
+            If Bus = Line45Bus4 Then Return Intervall45n4
+            If Bus = Line60Bus1 Then Return Intervall60n1
+            If Bus = Line60Bus2 Then Return Intervall60n2
+            If Bus = Line60Bus3 Then Return Intervall60n3
+            If Bus = Line115Bus1 Then Return Intervall115n1
+            If Bus = Line115Bus2 Then Return Intervall115n2
+            If Bus = Line204Bus1 Then Return Intervall204n1
+            If Bus = Line204Bus2 Then Return Intervall204n2
+            If Bus = Line204Bus3 Then Return Intervall204n3
+            If Bus = Line204Bus4 Then Return Intervall204n4
+            If Bus = Line217Bus1 Then Return Intervall217n1
+            If Bus = Line217Bus2 Then Return Intervall217n2
+            If Bus = Line220Bus1 Then Return Intervall220n1
+            If Bus = Line220Bus2 Then Return Intervall220n2
+            If Bus = Line233Bus1 Then Return Intervall233n1
+            If Bus = Line233Bus2 Then Return Intervall233n2
+            If Bus = Line233Bus3 Then Return Intervall233n3
+            If Bus = Line240Bus1 Then Return Intervall240n1
+            If Bus = Line250Bus1 Then Return Intervall250n1
+            If Bus = Line250Bus2 Then Return Intervall250n2
+            If Bus = Line430Bus1 Then Return Intervall430n1
+            If Bus = Line432Bus1 Then Return Intervall432n1
+            If Bus = Line434Bus1 Then Return Intervall434n1
+            If Bus = Line436Bus1 Then Return Intervall436n1
+            If Bus = Line534Bus1 Then Return Intervall534n1
+            If Bus = Line576Bus1 Then Return Intervall576n1
             ' An untracked bus reads as 0, so a caller cannot tell it apart from a tracked bus
             ' whose stored timer value is 0.
             Return 0
@@ -82,65 +82,65 @@ Partial Public Class LosSantosBusService2
             ' Unlike the getter, the setter has no early exit. All 57 tests run on every write. A
             ' vehicle held in more than one slot gets the value written into each of those fields,
             ' although the getter only reads the first.
-            If Bus = Line10Bus1 Then il10n1 = value
-            If Bus = Line10Bus2 Then il10n2 = value
-            If Bus = Line2Bus1 Then il2n1 = value
-            If Bus = Line2Bus2 Then il2n2 = value
-            If Bus = Line2Bus3 Then il2n3 = value
-            If Bus = Line4Bus1 Then il4n1 = value
-            If Bus = Line4Bus2 Then il4n2 = value
-            If Bus = Line4Bus3 Then il4n3 = value
-            If Bus = Line14Bus1 Then il14n1 = value
-            If Bus = Line14Bus2 Then il14n2 = value
-            If Bus = Line16Bus1 Then il16n1 = value
-            If Bus = Line16Bus2 Then il16n2 = value
-            If Bus = Line20Bus1 Then il20n1 = value
-            If Bus = Line20Bus2 Then il20n2 = value
-            If Bus = Line20Bus3 Then il20n3 = value
-            If Bus = Line20Bus4 Then il20n4 = value
-            If Bus = Line20Bus5 Then il20n5 = value
-            If Bus = Line20Bus6 Then il20n6 = value
-            If Bus = Line21Bus1 Then il21n1 = value
-            If Bus = Line30Bus1 Then il30n1 = value
-            If Bus = Line30Bus2 Then il30n2 = value
-            If Bus = Line30Bus3 Then il30n3 = value
-            If Bus = Line30Bus4 Then il30n4 = value
-            If Bus = Line33Bus1 Then il33n1 = value
-            If Bus = Line33Bus2 Then il33n2 = value
-            If Bus = Line33Bus3 Then il33n3 = value
-            If Bus = Line33Bus4 Then il33n4 = value
-            If Bus = Line33Bus5 Then il33n5 = value
-            If Bus = Line45Bus1 Then il45n1 = value
-            If Bus = Line45Bus2 Then il45n2 = value
-            If Bus = Line45Bus3 Then il45n3 = value
-            If Bus = Line45Bus4 Then il45n4 = value
-            If Bus = Line60Bus1 Then il60n1 = value
-            If Bus = Line60Bus2 Then il60n2 = value
-            If Bus = Line60Bus3 Then il60n3 = value
-            If Bus = Line115Bus1 Then il115n1 = value
-            If Bus = Line115Bus2 Then il115n2 = value
-            If Bus = Line204Bus1 Then il204n1 = value
-            If Bus = Line204Bus2 Then il204n2 = value
-            If Bus = Line204Bus3 Then il204n3 = value
-            If Bus = Line204Bus4 Then il204n4 = value
-            If Bus = Line217Bus1 Then il217n1 = value
-            If Bus = Line217Bus2 Then il217n2 = value
-            If Bus = Line220Bus1 Then il220n1 = value
-            If Bus = Line220Bus2 Then il220n2 = value
-            If Bus = Line233Bus1 Then il233n1 = value
-            If Bus = Line233Bus2 Then il233n2 = value
-            If Bus = Line233Bus3 Then il233n3 = value
-            If Bus = Line240Bus1 Then il240n1 = value
-            If Bus = Line250Bus1 Then il250n1 = value
-            If Bus = Line250Bus2 Then il250n2 = value
-            If Bus = Line430Bus1 Then il430n1 = value
-            If Bus = Line432Bus1 Then il432n1 = value
-            If Bus = Line434Bus1 Then il434n1 = value
-            If Bus = Line436Bus1 Then il436n1 = value
-            If Bus = Line534Bus1 Then il534n1 = value
+            If Bus = Line10Bus1 Then Intervall10n1 = value
+            If Bus = Line10Bus2 Then Intervall10n2 = value
+            If Bus = Line2Bus1 Then Intervall2n1 = value
+            If Bus = Line2Bus2 Then Intervall2n2 = value
+            If Bus = Line2Bus3 Then Intervall2n3 = value
+            If Bus = Line4Bus1 Then Intervall4n1 = value
+            If Bus = Line4Bus2 Then Intervall4n2 = value
+            If Bus = Line4Bus3 Then Intervall4n3 = value
+            If Bus = Line14Bus1 Then Intervall14n1 = value
+            If Bus = Line14Bus2 Then Intervall14n2 = value
+            If Bus = Line16Bus1 Then Intervall16n1 = value
+            If Bus = Line16Bus2 Then Intervall16n2 = value
+            If Bus = Line20Bus1 Then Intervall20n1 = value
+            If Bus = Line20Bus2 Then Intervall20n2 = value
+            If Bus = Line20Bus3 Then Intervall20n3 = value
+            If Bus = Line20Bus4 Then Intervall20n4 = value
+            If Bus = Line20Bus5 Then Intervall20n5 = value
+            If Bus = Line20Bus6 Then Intervall20n6 = value
+            If Bus = Line21Bus1 Then Intervall21n1 = value
+            If Bus = Line30Bus1 Then Intervall30n1 = value
+            If Bus = Line30Bus2 Then Intervall30n2 = value
+            If Bus = Line30Bus3 Then Intervall30n3 = value
+            If Bus = Line30Bus4 Then Intervall30n4 = value
+            If Bus = Line33Bus1 Then Intervall33n1 = value
+            If Bus = Line33Bus2 Then Intervall33n2 = value
+            If Bus = Line33Bus3 Then Intervall33n3 = value
+            If Bus = Line33Bus4 Then Intervall33n4 = value
+            If Bus = Line33Bus5 Then Intervall33n5 = value
+            If Bus = Line45Bus1 Then Intervall45n1 = value
+            If Bus = Line45Bus2 Then Intervall45n2 = value
+            If Bus = Line45Bus3 Then Intervall45n3 = value
+            If Bus = Line45Bus4 Then Intervall45n4 = value
+            If Bus = Line60Bus1 Then Intervall60n1 = value
+            If Bus = Line60Bus2 Then Intervall60n2 = value
+            If Bus = Line60Bus3 Then Intervall60n3 = value
+            If Bus = Line115Bus1 Then Intervall115n1 = value
+            If Bus = Line115Bus2 Then Intervall115n2 = value
+            If Bus = Line204Bus1 Then Intervall204n1 = value
+            If Bus = Line204Bus2 Then Intervall204n2 = value
+            If Bus = Line204Bus3 Then Intervall204n3 = value
+            If Bus = Line204Bus4 Then Intervall204n4 = value
+            If Bus = Line217Bus1 Then Intervall217n1 = value
+            If Bus = Line217Bus2 Then Intervall217n2 = value
+            If Bus = Line220Bus1 Then Intervall220n1 = value
+            If Bus = Line220Bus2 Then Intervall220n2 = value
+            If Bus = Line233Bus1 Then Intervall233n1 = value
+            If Bus = Line233Bus2 Then Intervall233n2 = value
+            If Bus = Line233Bus3 Then Intervall233n3 = value
+            If Bus = Line240Bus1 Then Intervall240n1 = value
+            If Bus = Line250Bus1 Then Intervall250n1 = value
+            If Bus = Line250Bus2 Then Intervall250n2 = value
+            If Bus = Line430Bus1 Then Intervall430n1 = value
+            If Bus = Line432Bus1 Then Intervall432n1 = value
+            If Bus = Line434Bus1 Then Intervall434n1 = value
+            If Bus = Line436Bus1 Then Intervall436n1 = value
+            If Bus = Line534Bus1 Then Intervall534n1 = value
             ' If this last test also fails, every field is left unchanged and the value is
             ' discarded without any error. A following read then returns 0.
-            If Bus = Line576Bus1 Then il576n1 = value
+            If Bus = Line576Bus1 Then Intervall576n1 = value
         End Set
     End Property
     ''' <summary>

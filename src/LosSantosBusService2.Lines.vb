@@ -825,125 +825,125 @@ Partial Public Class LosSantosBusService2
     End Function
 
     ''' <summary>
-    ''' This pairs each bus field with the dl field that carries the same line and bus number. The
+    ''' This pairs each bus field with the Driverl field that carries the same line and bus number. The
     ''' pairs must stay in step with Line and Number.
     ''' </summary>
     Public Function Driver(Bus As Vehicle) As Ped
-        If Bus = Line10Bus1 Then Return dl10n1
+        If Bus = Line10Bus1 Then Return Driverl10n1
 
-        If Bus = Line10Bus2 Then Return dl10n2
+        If Bus = Line10Bus2 Then Return Driverl10n2
 
-        If Bus = Line2Bus1 Then Return dl2n1
+        If Bus = Line2Bus1 Then Return Driverl2n1
 
-        If Bus = Line2Bus2 Then Return dl2n2
+        If Bus = Line2Bus2 Then Return Driverl2n2
 
-        If Bus = Line2Bus3 Then Return dl2n3
+        If Bus = Line2Bus3 Then Return Driverl2n3
 
-        If Bus = Line4Bus1 Then Return dl4n1
+        If Bus = Line4Bus1 Then Return Driverl4n1
 
-        If Bus = Line4Bus2 Then Return dl4n2
+        If Bus = Line4Bus2 Then Return Driverl4n2
 
-        If Bus = Line4Bus3 Then Return dl4n3
+        If Bus = Line4Bus3 Then Return Driverl4n3
 
-        If Bus = Line14Bus1 Then Return dl14n1
+        If Bus = Line14Bus1 Then Return Driverl14n1
 
-        If Bus = Line14Bus2 Then Return dl14n2
+        If Bus = Line14Bus2 Then Return Driverl14n2
 
-        If Bus = Line16Bus1 Then Return dl16n1
+        If Bus = Line16Bus1 Then Return Driverl16n1
 
-        If Bus = Line16Bus2 Then Return dl16n2
+        If Bus = Line16Bus2 Then Return Driverl16n2
 
-        If Bus = Line20Bus1 Then Return dl20n1
+        If Bus = Line20Bus1 Then Return Driverl20n1
 
-        If Bus = Line20Bus2 Then Return dl20n2
+        If Bus = Line20Bus2 Then Return Driverl20n2
 
-        If Bus = Line20Bus3 Then Return dl20n3
+        If Bus = Line20Bus3 Then Return Driverl20n3
 
-        If Bus = Line20Bus4 Then Return dl20n4
+        If Bus = Line20Bus4 Then Return Driverl20n4
 
-        If Bus = Line20Bus5 Then Return dl20n5
+        If Bus = Line20Bus5 Then Return Driverl20n5
 
-        If Bus = Line20Bus6 Then Return dl20n6
+        If Bus = Line20Bus6 Then Return Driverl20n6
 
-        If Bus = Line21Bus1 Then Return dl21n1
+        If Bus = Line21Bus1 Then Return Driverl21n1
 
-        If Bus = Line30Bus1 Then Return dl30n1
+        If Bus = Line30Bus1 Then Return Driverl30n1
 
-        If Bus = Line30Bus2 Then Return dl30n2
+        If Bus = Line30Bus2 Then Return Driverl30n2
 
-        If Bus = Line30Bus3 Then Return dl30n3
+        If Bus = Line30Bus3 Then Return Driverl30n3
 
-        If Bus = Line30Bus4 Then Return dl30n4
+        If Bus = Line30Bus4 Then Return Driverl30n4
 
-        If Bus = Line33Bus1 Then Return dl33n1
+        If Bus = Line33Bus1 Then Return Driverl33n1
 
-        If Bus = Line33Bus2 Then Return dl33n2
+        If Bus = Line33Bus2 Then Return Driverl33n2
 
-        If Bus = Line33Bus3 Then Return dl33n3
+        If Bus = Line33Bus3 Then Return Driverl33n3
 
-        If Bus = Line33Bus4 Then Return dl33n4
+        If Bus = Line33Bus4 Then Return Driverl33n4
 
-        If Bus = Line33Bus5 Then Return dl33n5
+        If Bus = Line33Bus5 Then Return Driverl33n5
 
-        If Bus = Line45Bus1 Then Return dl45n1
+        If Bus = Line45Bus1 Then Return Driverl45n1
 
-        If Bus = Line45Bus2 Then Return dl45n2
+        If Bus = Line45Bus2 Then Return Driverl45n2
 
-        If Bus = Line45Bus3 Then Return dl45n3
+        If Bus = Line45Bus3 Then Return Driverl45n3
 
-        If Bus = Line45Bus4 Then Return dl45n4
+        If Bus = Line45Bus4 Then Return Driverl45n4
 
-        If Bus = Line60Bus1 Then Return dl60n1
+        If Bus = Line60Bus1 Then Return Driverl60n1
 
-        If Bus = Line60Bus2 Then Return dl60n2
+        If Bus = Line60Bus2 Then Return Driverl60n2
 
-        If Bus = Line60Bus3 Then Return dl60n3
+        If Bus = Line60Bus3 Then Return Driverl60n3
 
-        If Bus = Line115Bus1 Then Return dl115n1
+        If Bus = Line115Bus1 Then Return Driverl115n1
 
-        If Bus = Line115Bus2 Then Return dl115n2
+        If Bus = Line115Bus2 Then Return Driverl115n2
 
-        If Bus = Line204Bus1 Then Return dl204n1
+        If Bus = Line204Bus1 Then Return Driverl204n1
 
-        If Bus = Line204Bus2 Then Return dl204n2
+        If Bus = Line204Bus2 Then Return Driverl204n2
 
-        If Bus = Line204Bus3 Then Return dl204n3
+        If Bus = Line204Bus3 Then Return Driverl204n3
 
-        If Bus = Line204Bus4 Then Return dl204n4
+        If Bus = Line204Bus4 Then Return Driverl204n4
 
-        If Bus = Line217Bus1 Then Return dl217n1
+        If Bus = Line217Bus1 Then Return Driverl217n1
 
-        If Bus = Line217Bus2 Then Return dl217n2
+        If Bus = Line217Bus2 Then Return Driverl217n2
 
-        If Bus = Line220Bus1 Then Return dl220n1
+        If Bus = Line220Bus1 Then Return Driverl220n1
 
-        If Bus = Line220Bus2 Then Return dl220n2
+        If Bus = Line220Bus2 Then Return Driverl220n2
 
-        If Bus = Line233Bus1 Then Return dl233n1
+        If Bus = Line233Bus1 Then Return Driverl233n1
 
-        If Bus = Line233Bus2 Then Return dl233n2
+        If Bus = Line233Bus2 Then Return Driverl233n2
 
-        If Bus = Line233Bus3 Then Return dl233n3
+        If Bus = Line233Bus3 Then Return Driverl233n3
 
-        If Bus = Line240Bus1 Then Return dl240n1
+        If Bus = Line240Bus1 Then Return Driverl240n1
 
-        If Bus = Line250Bus1 Then Return dl250n1
+        If Bus = Line250Bus1 Then Return Driverl250n1
 
-        If Bus = Line250Bus2 Then Return dl250n2
+        If Bus = Line250Bus2 Then Return Driverl250n2
 
-        If Bus = Line430Bus1 Then Return dl430n1
+        If Bus = Line430Bus1 Then Return Driverl430n1
 
-        If Bus = Line432Bus1 Then Return dl432n1
+        If Bus = Line432Bus1 Then Return Driverl432n1
 
-        If Bus = Line434Bus1 Then Return dl434n1
+        If Bus = Line434Bus1 Then Return Driverl434n1
 
-        If Bus = Line436Bus1 Then Return dl436n1
+        If Bus = Line436Bus1 Then Return Driverl436n1
 
-        If Bus = Line534Bus1 Then Return dl534n1
+        If Bus = Line534Bus1 Then Return Driverl534n1
 
-        If Bus = Line576Bus1 Then Return dl576n1
+        If Bus = Line576Bus1 Then Return Driverl576n1
 
-        Return dl10n1
+        Return Driverl10n1
     End Function
 
     Public Function IsInRange(Pos As Vector3) As Boolean

@@ -452,8 +452,8 @@ Partial Public Class LosSantosBusService2
 
     ''' <summary>
     ''' Eight per-bus groups begin here: IsStopped, IsTasked, LastTaskedFixIndex, NextStationIndex,
-    ''' TimerSet, il, ExitNumber and ClientsEntering. Each lists the same 57 suffixes in the same
-    ''' order, from l2n1 to l576n1. The number after l runs from 2 to 576 and the number after n
+    ''' TimerSet, Intervall, ExitNumber and ClientsEntering. Each lists the same 57 suffixes in the
+    ''' same order, from l2n1 to l576n1. The number after l runs from 2 to 576 and the number after n
     ''' runs from 1 to 6. l20 has six entries, l33 has five, and l4, l30, l45 and l204 have up to
     ''' four. A bus added or removed in one group needs the matching change in all eight, so that
     ''' one suffix always names the same bus everywhere.
@@ -642,7 +642,7 @@ Partial Public Class LosSantosBusService2
 
 
     ''' <summary>
-    ''' NextStationIndex, TimerSet, il and ExitNumber all start at 0 for every bus, and
+    ''' NextStationIndex, TimerSet, Intervall and ExitNumber all start at 0 for every bus, and
     ''' ClientsEntering starts False for every bus. A fresh script instance therefore holds no
     ''' carried-over progress for any bus.
     ''' </summary>
@@ -762,63 +762,63 @@ Partial Public Class LosSantosBusService2
     Dim TimerSetl534n1 As Integer = 0
     Dim TimerSetl576n1 As Integer = 0
 
-    Dim il2n1 As Integer = 0
-    Dim il2n2 As Integer = 0
-    Dim il2n3 As Integer = 0
-    Dim il4n1 As Integer = 0
-    Dim il4n2 As Integer = 0
-    Dim il4n3 As Integer = 0
-    Dim il10n1 As Integer = 0
-    Dim il10n2 As Integer = 0
-    Dim il14n1 As Integer = 0
-    Dim il14n2 As Integer = 0
-    Dim il16n1 As Integer = 0
-    Dim il16n2 As Integer = 0
-    Dim il20n1 As Integer = 0
-    Dim il20n2 As Integer = 0
-    Dim il20n3 As Integer = 0
-    Dim il20n4 As Integer = 0
-    Dim il20n5 As Integer = 0
-    Dim il20n6 As Integer = 0
-    Dim il21n1 As Integer = 0
-    Dim il30n1 As Integer = 0
-    Dim il30n2 As Integer = 0
-    Dim il30n3 As Integer = 0
-    Dim il30n4 As Integer = 0
-    Dim il33n1 As Integer = 0
-    Dim il33n2 As Integer = 0
-    Dim il33n3 As Integer = 0
-    Dim il33n4 As Integer = 0
-    Dim il33n5 As Integer = 0
-    Dim il45n1 As Integer = 0
-    Dim il45n2 As Integer = 0
-    Dim il45n3 As Integer = 0
-    Dim il45n4 As Integer = 0
-    Dim il60n1 As Integer = 0
-    Dim il60n2 As Integer = 0
-    Dim il60n3 As Integer = 0
-    Dim il115n1 As Integer = 0
-    Dim il115n2 As Integer = 0
-    Dim il204n1 As Integer = 0
-    Dim il204n2 As Integer = 0
-    Dim il204n3 As Integer = 0
-    Dim il204n4 As Integer = 0
-    Dim il217n1 As Integer = 0
-    Dim il217n2 As Integer = 0
-    Dim il220n1 As Integer = 0
-    Dim il220n2 As Integer = 0
-    Dim il233n1 As Integer = 0
-    Dim il233n2 As Integer = 0
-    Dim il233n3 As Integer = 0
-    Dim il240n1 As Integer = 0
-    Dim il250n1 As Integer = 0
-    Dim il250n2 As Integer = 0
-    Dim il430n1 As Integer = 0
-    Dim il432n1 As Integer = 0
-    Dim il434n1 As Integer = 0
-    Dim il436n1 As Integer = 0
-    Dim il534n1 As Integer = 0
-    Dim il576n1 As Integer = 0
+    Dim Intervall2n1 As Integer = 0
+    Dim Intervall2n2 As Integer = 0
+    Dim Intervall2n3 As Integer = 0
+    Dim Intervall4n1 As Integer = 0
+    Dim Intervall4n2 As Integer = 0
+    Dim Intervall4n3 As Integer = 0
+    Dim Intervall10n1 As Integer = 0
+    Dim Intervall10n2 As Integer = 0
+    Dim Intervall14n1 As Integer = 0
+    Dim Intervall14n2 As Integer = 0
+    Dim Intervall16n1 As Integer = 0
+    Dim Intervall16n2 As Integer = 0
+    Dim Intervall20n1 As Integer = 0
+    Dim Intervall20n2 As Integer = 0
+    Dim Intervall20n3 As Integer = 0
+    Dim Intervall20n4 As Integer = 0
+    Dim Intervall20n5 As Integer = 0
+    Dim Intervall20n6 As Integer = 0
+    Dim Intervall21n1 As Integer = 0
+    Dim Intervall30n1 As Integer = 0
+    Dim Intervall30n2 As Integer = 0
+    Dim Intervall30n3 As Integer = 0
+    Dim Intervall30n4 As Integer = 0
+    Dim Intervall33n1 As Integer = 0
+    Dim Intervall33n2 As Integer = 0
+    Dim Intervall33n3 As Integer = 0
+    Dim Intervall33n4 As Integer = 0
+    Dim Intervall33n5 As Integer = 0
+    Dim Intervall45n1 As Integer = 0
+    Dim Intervall45n2 As Integer = 0
+    Dim Intervall45n3 As Integer = 0
+    Dim Intervall45n4 As Integer = 0
+    Dim Intervall60n1 As Integer = 0
+    Dim Intervall60n2 As Integer = 0
+    Dim Intervall60n3 As Integer = 0
+    Dim Intervall115n1 As Integer = 0
+    Dim Intervall115n2 As Integer = 0
+    Dim Intervall204n1 As Integer = 0
+    Dim Intervall204n2 As Integer = 0
+    Dim Intervall204n3 As Integer = 0
+    Dim Intervall204n4 As Integer = 0
+    Dim Intervall217n1 As Integer = 0
+    Dim Intervall217n2 As Integer = 0
+    Dim Intervall220n1 As Integer = 0
+    Dim Intervall220n2 As Integer = 0
+    Dim Intervall233n1 As Integer = 0
+    Dim Intervall233n2 As Integer = 0
+    Dim Intervall233n3 As Integer = 0
+    Dim Intervall240n1 As Integer = 0
+    Dim Intervall250n1 As Integer = 0
+    Dim Intervall250n2 As Integer = 0
+    Dim Intervall430n1 As Integer = 0
+    Dim Intervall432n1 As Integer = 0
+    Dim Intervall434n1 As Integer = 0
+    Dim Intervall436n1 As Integer = 0
+    Dim Intervall534n1 As Integer = 0
+    Dim Intervall576n1 As Integer = 0
 
     Dim ExitNumberl2n1 As Integer = 0
     Dim ExitNumberl2n2 As Integer = 0
