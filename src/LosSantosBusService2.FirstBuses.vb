@@ -1,4 +1,3 @@
-Imports System.Resources
 Imports GTA
 Imports GTA.Math
 Imports GTA.Native

@@ -2,9 +2,6 @@ Imports GTA
 Imports GTA.Math
 Imports GTA.Native
 Imports System.Windows.Forms
-Imports System.Drawing
-Imports System.Media
-Imports System.CodeDom
 
 Partial Public Class LosSantosBusService2
     Inherits Script

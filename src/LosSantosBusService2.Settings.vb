@@ -4,7 +4,6 @@ Imports GTA
 Imports GTA.Native
 Imports GTA.Math
 Imports System.Windows.Forms
-Imports System.Drawing
 
 
 Partial Public Class LosSantosBusService2

@@ -1,5 +1,4 @@
 Option Strict Off
-Imports System.Math
 Imports GTA
 Imports GTA.Math
 Imports GTA.Native
