@@ -1,4 +1,4 @@
-''' <summary>Stop names, the in-bus display and the station board (issue 6).</summary>
+''' <summary>Stop names, the in-bus display and the station board.</summary>
 Public Class DisplayTests
     <Fact>
     Public Sub StationNameIsTheSameForBothHalvesOfAPairAndEmptyAwayFromStops()

@@ -1,4 +1,4 @@
-''' <summary>The player boards, pays and carries a bicycle (issue 2).</summary>
+''' <summary>The player boards, pays and carries a bicycle.</summary>
 Public Class RiderTests
     <Fact>
     Public Sub PlayerHoldingEnterWalksToTheOpenBusAndTakesThePassengerSeat()

@@ -1,4 +1,4 @@
-''' <summary>Buses follow their routes stop by stop (issue 4).</summary>
+''' <summary>Buses follow their routes stop by stop.</summary>
 Public Class RouteTests
     <Fact>
     Public Sub ABusDrivesToItsStopStandsWithDoorsOpenDepartsAfterWaitTimeAndGoesOn()

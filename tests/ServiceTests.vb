@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-''' <summary>Settings, switching the service off and on, and stopping the script (issue 2).</summary>
+''' <summary>Settings, switching the service off and on, and stopping the script.</summary>
 Public Class ServiceTests
     <Fact>
     Public Sub CustomEnterKeyFromTheIniIsTheKeyThatBoards()

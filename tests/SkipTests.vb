@@ -1,4 +1,4 @@
-''' <summary>A rider skips waiting or skips ahead (issue 5).</summary>
+''' <summary>A rider skips waiting or skips ahead.</summary>
 Public Class SkipTests
     Private Shared ReadOnly G As GTA.Control = CType(System.Windows.Forms.Keys.G, GTA.Control)
 

@@ -1,4 +1,4 @@
-''' <summary>Buses spawn at stops out of view in the player's zone (issue 3).</summary>
+''' <summary>Buses spawn at stops out of view in the player's zone.</summary>
 Public Class SpawnTests
     Private Shared Sub AssertPlacedInZone(svc As Service, buses As IEnumerable(Of Vehicle))
         Dim s = svc.Script
