@@ -228,7 +228,7 @@ Partial Public Class LosSantosBusService2
             ' Bus management starts once Timer passes 30 * FeatureBegin, for example after 300
             ' ticks when FeatureBegin is 10. It stays off while the service is disabled, but Timer
             ' keeps counting.
-            If Timer > (30 * FeatureBegin) And deleted = False Then
+            If Timer > (30 * FeatureBegin) And ServiceDisabled = False Then
                 If Timer Mod RefreshTime = 0 Then
                     AddBuses()
                 End If
@@ -262,7 +262,7 @@ Partial Public Class LosSantosBusService2
                 ' 300 they start after tick 720.
                 If Timer > ((FeatureBegin * 30) + RefreshTime + 120) Then
                     If IsPremuim = True Then
-                        If DisplayBD = True Then
+                        If BusDisplayOn = True Then
                             BusDisplay()
                         End If
                         BusDisplayInBus()
@@ -276,12 +276,12 @@ Partial Public Class LosSantosBusService2
                 If (EnableCustomDisplayKey = False And Game.IsControlJustPressed(2, Control.Context)) Or (EnableCustomDisplayKey = True And Game.IsControlJustPressed(2, CustomDisplayKey)) Then
                     ' Setting KeyReady to False here stops the next If from turning the display
                     ' straight back off on the same press. KeyReady comes back every 4 ticks.
-                    If DisplayBD = False And KeyReady = True Then
-                        DisplayBD = True
+                    If BusDisplayOn = False And KeyReady = True Then
+                        BusDisplayOn = True
                         KeyReady = False
                     End If
-                    If DisplayBD = True And KeyReady = True Then
-                        DisplayBD = False
+                    If BusDisplayOn = True And KeyReady = True Then
+                        BusDisplayOn = False
                         KeyReady = False
                     End If
                 End If
@@ -308,7 +308,8 @@ Partial Public Class LosSantosBusService2
     End Sub
     ''' <summary>
     ''' When the script is aborted, it removes its own buses and then every bus or airbus in the
-    ''' world, together with their drivers and passengers. Setting deleted stops further spawning.
+    ''' world, together with their drivers and passengers. Setting ServiceDisabled stops further
+    ''' spawning.
     ''' </summary>
     Public Sub ScriptAborted(sender As Object, e As EventArgs) Handles Me.Aborted
         For Each bus As Vehicle In WorkingBuses
@@ -327,23 +328,23 @@ Partial Public Class LosSantosBusService2
                 bus.Delete()
             End If
         Next
-        deleted = True
+        ServiceDisabled = True
     End Sub
     Public Sub Pressed(sender As Object, k As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' F11 enables the service without checking KeyReady.
         If k.KeyCode = Windows.Forms.Keys.F11 Then
-            deleted = False
+            ServiceDisabled = False
             UI.ShowSubtitle("LSBS enabled", 2000)
         End If
         If k.KeyCode = Windows.Forms.Keys.F10 Then
             ' This branch sets KeyReady to False, so the disable branch below cannot run on the
             ' same F10 press.
-            If KeyReady = True And deleted = True Then
-                deleted = False
+            If KeyReady = True And ServiceDisabled = True Then
+                ServiceDisabled = False
                 UI.ShowSubtitle("LSBS enabled", 2000)
                 KeyReady = False
             End If
-            If KeyReady = True And deleted = False Then
+            If KeyReady = True And ServiceDisabled = False Then
                 ' Disabling with F10 removes only the buses in WorkingBuses, not every bus in the
                 ' world.
                 For Each bus As Vehicle In WorkingBuses
@@ -353,7 +354,7 @@ Partial Public Class LosSantosBusService2
                     bus.GetPedOnSeat(GTA.VehicleSeat.Driver).Delete()
                     bus.Delete()
                 Next
-                deleted = True
+                ServiceDisabled = True
                 UI.ShowSubtitle("LSBS disabled", 2000)
                 KeyReady = False
             End If

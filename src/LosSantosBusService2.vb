@@ -938,8 +938,8 @@ Partial Public Class LosSantosBusService2
 
     ''' <summary>
     ''' Of the general state flags, only FollowStationSeriesEnabled starts True. SettingsLoaded,
-    ''' BikeAttached, ShowDisplay, ShowSkipWaitingHint, ShowSkipTrackHint, Hinted, deleted, KeyReady
-    ''' and DisplayBD all start False.
+    ''' BikeAttached, ShowDisplay, ShowSkipWaitingHint, ShowSkipTrackHint, Hinted, ServiceDisabled,
+    ''' KeyReady and BusDisplayOn all start False.
     ''' </summary>
     Dim SettingsLoaded As Boolean = False
     Dim BikeAttached As Boolean = False
@@ -973,10 +973,10 @@ Partial Public Class LosSantosBusService2
     Dim ZoneY2 As Single = -1124
     Dim ZoneY3 As Single = -2230
     Dim ZoneY4 As Single = -3336
-    Dim deleted As Boolean = False
+    Dim ServiceDisabled As Boolean = False
     Dim KeyReady As Boolean = False
     Dim FollowStationSeriesEnabled As Boolean = True
-    Dim DisplayBD As Boolean = False
+    Dim BusDisplayOn As Boolean = False
     ''' <summary>
     ''' Timer and counts are the only general counters, and both start at 0.
     ''' </summary>
