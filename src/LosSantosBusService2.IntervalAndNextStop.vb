@@ -8,10 +8,10 @@ Partial Public Class LosSantosBusService2
     Inherits Script
 
     ''' <summary>
-    ''' Each of the two properties below, like IsTasked in LosSantosBusService2.OtherBusesAndTasks.vb, maps a bus to
-    ''' its own backing field by testing the vehicle against every named bus slot in turn. The
-    ''' getter and setter lists must cover the same slots in the same order. A bus added to only
-    ''' one list either reads back a value it was
+    ''' Each of the two properties below, like IsTasked in
+    ''' LosSantosBusService2.OtherBusesAndTasks.vb, maps a bus to its own backing field by testing
+    ''' the vehicle against every named bus slot in turn. The getter and setter lists must cover the
+    ''' same slots in the same order. A bus added to only one list either reads back a value it was
     ''' never given or has its writes dropped. A vehicle that matches no slot is untracked, and each
     ''' property has its own fallback for that case.
     ''' </summary>

@@ -822,8 +822,8 @@ Partial Public Class LosSantosBusService2
     End Function
 
     ''' <summary>
-    ''' This pairs each bus field with the Driverl field that carries the same line and bus number. The
-    ''' pairs must stay in step with Line and Number.
+    ''' This pairs each bus field with the Driverl field that carries the same line and bus number.
+    ''' The pairs must stay in step with Line and Number.
     ''' </summary>
     Public Function Driver(Bus As Vehicle) As Ped
         If Bus = Line10Bus1 Then Return Driverl10n1
